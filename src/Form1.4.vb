@@ -1,0 +1,107 @@
+Imports System.Drawing.Imaging
+Imports System.Threading
+Imports Sunny.UI
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private Async Sub ProcessImages()
+        Dim sourceFolderPath As String = TextBox1.Text
+        Dim targetWidth As Integer
+        Dim targetHeight As Integer
+        Dim percentage As Single = 1.0
+
+        If Not ValidateAndSetDimensions(targetWidth, targetHeight, percentage) Then Return
+        Dim saveFormat As ImageFormat = ImageFormat.Jpeg
+        Dim saveExtension As String = String.Empty
+        If Not SetSaveFormat(saveFormat, saveExtension) Then Return
+
+        ' The save folder is obtained before the image count is checked.
+        Dim saveFolder = CreateSaveFolder()
+        Dim imageFiles = GetImageFiles(sourceFolderPath)
+
+        imageFileCount = imageFiles.Length
+        processedImagesCount = 0
+        UpdateProgress()
+
+        ' With no images, the buttons are restored, the bar is hidden and the user is told before
+        ' any work starts.
+        If imageFileCount = 0 Then
+            RestoreButtonState()
+            ProgressBar1.Visible = False
+            MsgBox("选择的文件夹中没有图片", MsgBoxStyle.OkOnly, "没有图片")
+            Return
+        End If
+
+        ' Asks only for 50 or more images when parallel mode is off; answering No keeps the
+        ' one-at-a-time path.
+        If imageFileCount >= 50 AndAlso Not CheckBox3.Checked Then
+            Dim result = MessageBox.Show("图片超过50张，是否使用多线程处理？多线程中会忽略所有提示，默认2倍线程并发", "多线程处理", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            If result = DialogResult.Yes Then
+                CheckBox3.Checked = True
+            End If
+        End If
+
+        Dim processedCount As Integer
+        If CheckBox3.Checked Then
+            processedCount = Await ProcessImagesWithThreadsAsync(imageFiles, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+        Else
+            processedCount = Await ProcessImagesWithoutThreadsAsync(imageFiles, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+        End If
+
+        ' Invoke runs the completion step on the UI thread.
+        Invoke(Sub() ProcessCompleted(saveFolder, processedCount))
+    End Sub
+
+    ''' <summary>
+    ''' Runs at most ProcessorCount × NumericUpDown5 images at once; for example, 8 cores with a
+    ''' setting of 2 allows 16. It returns how many images finished without throwing.
+    ''' </summary>
+    Private Async Function ProcessImagesWithThreadsAsync(imageFiles As String(), saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task(Of Integer)
+        Dim totalImage As Integer = imageFiles.Length
+        Dim currentProgress As Integer = 0
+        Dim processedImage As Integer = 0
+        Dim maxConcurrency As Integer = Convert.ToInt32(NumericUpDown5.Value)
+        Dim concurrencyLimit As Integer = Environment.ProcessorCount * maxConcurrency
+        Dim semaphore As New SemaphoreSlim(concurrencyLimit)
+        Dim tasks As New List(Of Task)
+
+        For Each file In imageFiles
+            ' Waiting before each Task.Run pauses the loop itself once the limit is reached, so no
+            ' more tasks exist than free slots.
+            Await semaphore.WaitAsync()
+            Dim processTask = Task.Run(
+        Async Function()
+            Try
+                Await ProcessSingleImageAsync(file, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+            Finally
+                semaphore.Release()
+            End Try
+
+            ' 更新UI
+            Invoke(Sub()
+                       ' 使用新的进度更新模式
+                       Interlocked.Increment(processedImage)
+                       Interlocked.CompareExchange(currentProgress, processedImage \ GetNumberOfCores(), currentProgress)
+
+                       ' 安全地更新文本框
+                       TextBox7.Text = currentProgress
+
+                       ' 安全地更新进度条
+                       If TextBox7.Text = TextBox6.Text Then
+                           ProgressBar1.Value = ProgressBar1.Maximum
+                       Else
+                           ProgressBar1.Value = (TextBox7.Text / TextBox6.Text) * ProgressBar1.Maximum
+                       End If
+                   End Sub)
+        End Function)
+            tasks.Add(processTask)
+        Next
+
+        ' Waits for the images still in flight; an exception from any image is raised here, after
+        ' all have finished.
+        Await Task.WhenAll(tasks)
+        Return processedImage
+    End Function
+
+End Class
