@@ -43,11 +43,21 @@ Partial Public Class Form1
         End If
 
         Dim processedCount As Integer
-        If CheckBox3.Checked Then
-            processedCount = Await ProcessImagesWithThreadsAsync(imageFiles, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
-        Else
-            processedCount = Await ProcessImagesWithoutThreadsAsync(imageFiles, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
-        End If
+        Try
+            If CheckBox3.Checked Then
+                processedCount = Await ProcessImagesWithThreadsAsync(imageFiles, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+            Else
+                processedCount = Await ProcessImagesWithoutThreadsAsync(imageFiles, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+            End If
+        Catch ex As OperationCanceledException
+            ' Cancel in ErrorForm stops the batch; the window is given back without a report.
+            Invoke(Sub()
+                       RestoreButtonState()
+                       ProgressBar1.Visible = False
+                       Label5.Visible = False
+                   End Sub)
+            Return
+        End Try
 
         ' Invoke runs the completion step on the UI thread.
         Invoke(Sub() ProcessCompleted(saveFolder, processedCount))
@@ -59,7 +69,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Async Function ProcessImagesWithThreadsAsync(imageFiles As String(), saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task(Of Integer)
         Dim totalImage As Integer = imageFiles.Length
-        Dim currentProgress As Integer = 0
         Dim processedImage As Integer = 0
         Dim maxConcurrency As Integer = Convert.ToInt32(NumericUpDown5.Value)
         Dim concurrencyLimit As Integer = Environment.ProcessorCount * maxConcurrency
@@ -82,17 +91,8 @@ Partial Public Class Form1
             Invoke(Sub()
                        ' 使用新的进度更新模式
                        Interlocked.Increment(processedImage)
-                       Interlocked.CompareExchange(currentProgress, processedImage \ GetNumberOfCores(), currentProgress)
-
-                       ' 安全地更新文本框
-                       TextBox7.Text = currentProgress
-
-                       ' 安全地更新进度条
-                       If TextBox7.Text = TextBox6.Text Then
-                           ProgressBar1.Value = ProgressBar1.Maximum
-                       Else
-                           ProgressBar1.Value = (TextBox7.Text / TextBox6.Text) * ProgressBar1.Maximum
-                       End If
+                       processedImagesCount = processedImage
+                       UpdateProgress()
                    End Sub)
         End Function)
             tasks.Add(processTask)
@@ -103,5 +103,29 @@ Partial Public Class Form1
         Await Task.WhenAll(tasks)
         Return processedImage
     End Function
+
+    ''' <summary>
+    ''' One image of the parallel path. 多线程中会忽略所有提示: a failing image shows nothing and the
+    ''' run goes on with the others.
+    ''' </summary>
+    Private Async Function ProcessSingleImageAsync(file As String, saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task
+        Try
+            Await ProcessImageAsync(file, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+        Catch ex As Exception
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs on the UI thread when a batch ends: gives the window back and reports the count.
+    ''' </summary>
+    Private Sub ProcessCompleted(saveFolder As String, processedCount As Integer)
+        RestoreButtonState()
+        ProgressBar1.Visible = False
+        Label5.Visible = False
+        Dim result As DialogResult = MessageBox.Show($"处理完成，共处理{processedCount}张图片，是否打开文件夹？", "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+        If result = DialogResult.Yes Then
+            Process.Start("explorer.exe", saveFolder)
+        End If
+    End Sub
 
 End Class

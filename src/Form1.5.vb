@@ -17,7 +17,6 @@ Partial Public Class Form1
         Dim processCount As Integer = 0
         ' Snapshot of the setting; the dialog below may switch it on partway through the loop.
         Dim skipErrors As Boolean = AppSettings.DoNotShowError
-        Dim processedImagesCount2 As Integer = 0
         For Each imageFile As String In imageFiles
             Try
                 Await ProcessImageAsync(imageFile, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
@@ -45,19 +44,13 @@ Partial Public Class Form1
                     End If
 
                 End If
-
-                ' A failed image still advances the shared progress counter.
-                processedImagesCount += 1
-                UpdateProgress()
-                processedImagesCount2 += 1
             End Try
-        Next
-        Return processedImagesCount2
-    End Function
 
-    Private Async Function ProcessImageAsync(file As String, saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task
-        Await Task.Run(Sub()
-                       End Sub)
+            ' Every image, failed or not, advances the shared progress counter.
+            processedImagesCount += 1
+            UpdateProgress()
+        Next
+        Return processCount
     End Function
 
     ''' <summary>

@@ -2,7 +2,6 @@ Imports System.Drawing.Imaging
 Imports System.Threading
 Imports System.Windows.Forms.VisualStyles
 Imports ImageMagick
-Imports MetadataExtractor
 Imports MetadataExtractor.Formats.Exif
 Imports MetadataExtractor.Formats.Exif.Makernotes
 Partial Public Class Form1

@@ -307,8 +307,8 @@ Partial Public Class Form1
                            If selectedFormat Is Nothing Then
                                outputFilePath = Path.Combine(outputDirectory, $"{outputFileName}{Path.GetExtension(imagePath)}")
                            Else
-                               ' ComboBox5's text is appended as-is, so it must include its own
-                               ' leading dot.
+                               ' The extension from SetSaveFormat is appended as-is, so it must
+                               ' include its own leading dot.
                                outputFilePath = Path.Combine(outputDirectory, $"{outputFileName}{outputFormat}")
                            End If
 
@@ -318,143 +318,6 @@ Partial Public Class Form1
                            originalImage.Dispose()
                            resizedImage.Dispose()
                        End Sub)
-    End Function
-
-    ''' <summary>
-    ''' Images run one at a time: each Task.Run is awaited before the loop moves on, so the
-    ''' semaphore of 8 never holds more than one slot. Only files with a listed extension are
-    ''' processed; others are skipped without being counted as processed or invalid.
-    ''' </summary>
-    Private Async Function ResizeImagesAsync() As Task
-        Dim semaphore = New SemaphoreSlim(8)
-        Dim totalImages As Integer = UIListBox1.Items.Count
-
-        Dim selectedFormat As ImageFormat = Nothing
-        Dim outputFormat As String = Nothing
-        If CheckBox9.Checked Then
-            outputFormat = ComboBox5.Text
-            selectedFormat = GetImageFormat(outputFormat)
-        End If
-        Dim selectedResolution As String = ComboBox2.Text
-
-        Dim validImageExtensions As String() = {".jpg", ".jpeg", ".png", ".bmp", ".gif"}
-        Dim processedCount As Integer = 0
-        Dim invalidImagesCount As Integer = 0
-
-        Dim outputDirectory As String = UITextBox1.Text
-
-        Dim selectedWidth As Integer = 0
-        Dim selectedHeight As Integer = 0
-        Dim scaleFactor As Single = 0
-        ' selectedWidth is an Integer passed to a Single ByRef parameter, so the parsed value is
-        ' converted back to Integer. For example "800" gives 800. The one number is used for both
-        ' width and height, so fixed-size output is always square.
-        If RadioButton1.Checked AndAlso Single.TryParse(selectedResolution, selectedWidth) Then
-            selectedHeight = selectedWidth
-            ' 输入为分辨率
-        ElseIf RadioButton2.Checked AndAlso selectedResolution.EndsWith("%") Then
-            Dim percentage As Single
-            Dim dresult = Single.TryParse(selectedResolution.TrimEnd("%"c), percentage)
-            scaleFactor = percentage / 100.0
-            ' 输入为比例
-        End If
-
-        For Each item As String In UIListBox1.Items
-            Dim extension As String = Path.GetExtension(item).ToLower()
-
-            ' Contains is case-sensitive, which is why the extension was lowercased first.
-            If validImageExtensions.Contains(extension) Then
-
-                Dim imagePath As String = item
-
-                Await semaphore.WaitAsync()
-                Await Task.Run(Async Function()
-                                   Try
-                                       Await ProcessImageAsync(imagePath, outputDirectory, selectedWidth, selectedHeight, scaleFactor, selectedFormat, outputFormat)
-
-                                       ' 更新进度条和标签
-                                       Me.Invoke(Sub()
-                                                     processedCount += 1
-                                                     Label5.Text = $"已处理 {processedCount} 张，共 {totalImages} 张，{invalidImagesCount}张无效图片"
-                                                     UpdateLabel5Position()
-                                                     processedImagesCount += 1
-                                                     CenterLabel(Label17)
-                                                     UpdateProgress()
-                                                 End Sub)
-                                   Catch ex As Exception
-                                       ' A failed image still advances the overall progress so the
-                                       ' bar can reach the end, but it does not raise
-                                       ' processedCount.
-                                       processedImagesCount += 1
-                                       UpdateProgress()
-                                       Interlocked.Increment(invalidImagesCount)
-                                   Finally
-                                       ' Releasing in Finally frees the slot even when processing
-                                       ' throws.
-                                       semaphore.Release()
-                                   End Try
-                               End Function)
-
-            End If
-        Next
-
-    End Function
-
-    ''' <summary>
-    ''' newWidth is used as both width and height, and the output keeps the original format.
-    ''' ProcessImageAsync reads RadioButton1 and RadioButton2 itself, so newWidth only takes effect
-    ''' when RadioButton1 is checked.
-    ''' </summary>
-    Private Async Function ResizeImagesAsync(newWidth As Integer) As Task
-
-        Dim selectedFormat As ImageFormat = Nothing
-        Dim outputFormat As String = Nothing
-
-        Dim invalidImagesCount As Integer = 0
-
-        Dim start As Integer = -1
-        Dim selectedFiles() As String
-        If ComboBox6.Text = "" Then
-            ' 如果未选择，则处理所有文件
-            selectedFiles = UIListBox1.Items().OfType(Of String)().ToArray()
-            start = UIListBox1.Items.Count
-        Else
-            ' Integer.Parse and CInt throw on non-numeric text. There is no Try in this method, so
-            ' the exception reaches the caller.
-            Dim selectedIndices As Integer() = {Integer.Parse(ComboBox7.Text)}
-            Dim selectedFileCount As Integer = CInt(ComboBox6.Text)
-            ' 根据选择的数量创建文件列表
-            Dim selectedFiles2 As String() = UIListBox1.Items().OfType(Of String)().ToArray()
-            ' Files are always taken from the start of the list. ComboBox7 only shifts the counter
-            ' shown in Label5.
-            selectedFiles = selectedFiles2.Take(selectedFileCount).ToArray()
-            start = selectedIndices(0) - 1
-        End If
-        For Each filePath As String In selectedFiles
-
-            Dim imagePath As String = filePath
-            Dim outputDirectory As String = UITextBox1.Text
-            Dim selectedWidth As Integer = newWidth
-            Dim selectedHeight As Integer = newWidth
-            Dim scaleFactor As Single = 0
-
-            ' There is no Try here, so an exception from one image ends the remaining loop.
-            Await ProcessImageAsync(imagePath, outputDirectory, selectedWidth, selectedHeight, scaleFactor, selectedFormat, outputFormat)
-            Me.Invoke(Sub()
-
-                          start += 1
-                          Label5.Text = $"已处理 {start} 张图片，共 {selectedFiles.Length} 张，{invalidImagesCount}张无效图片"
-                          UpdateLabel5Position()
-                          CenterLabel(Label17)
-                          processedImagesCount += 1
-                          UpdateProgress()
-                          ' This runs inside Invoke on the UI thread, so the form pauses 50 ms per
-                          ' image.
-                          Thread.Sleep(50)
-                      End Sub)
-
-        Next
-
     End Function
 
 End Class

@@ -1798,7 +1798,7 @@ Public Class ImagesConvert
 
                                            ' 遍历所有的元数据目录和标签
                                            For Each directory In directories
-                                               For Each tag In directory.Tags
+                                               For Each tag As MetadataExtractor.Tag In directory.Tags
                                                    Dim tagName As String = tag.Name
                                                    Dim tagDescription As String = tag.Description
 
