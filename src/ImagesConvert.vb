@@ -307,7 +307,7 @@ Public Class ImagesConvert
                                                                          End If
                                                                          listViewFiles.Items.AddRange(fileInfos.ToArray())
                                                                          listViewFiles.EndUpdate()
-                                                                         listViewFiles.TopItem = listViewFiles.Items(listViewFiles.Items.Count - 1)
+                                                                         listViewFiles.EnsureVisible(listViewFiles.Items.Count - 1)
                                                                          AddFilesEnableBT()
                                                                          AdjustListViewColumns()
                                                                      End Sub)
@@ -1041,7 +1041,7 @@ Public Class ImagesConvert
                               listViewFiles.BeginUpdate()
                               listViewFiles.Items.AddRange(fileInfos.ToArray())
                               listViewFiles.EndUpdate()
-                              listViewFiles.TopItem = listViewFiles.Items(listViewFiles.Items.Count - 1)
+                              listViewFiles.EnsureVisible(listViewFiles.Items.Count - 1)
                               AddFilesEnableBT()
                           End Sub)
             Else
@@ -1136,7 +1136,7 @@ Public Class ImagesConvert
                                                      listViewFiles.EndUpdate()
 
                                                      ' 滚动到最后一个项
-                                                     listViewFiles.TopItem = listViewFiles.Items(listViewFiles.Items.Count - 1)
+                                                     listViewFiles.EnsureVisible(listViewFiles.Items.Count - 1)
                                                      AddFilesEnableBT()
                                                  End Sub)
                                    End If
@@ -1379,7 +1379,7 @@ Public Class ImagesConvert
 
                                                            image.Composite(mask, 0, 0, CompositeOperator.DstIn)
 
-                                                           image.Resize(New MagickGeometry(CType(Width, UInteger), CType(Height, UInteger)))
+                                                           image.Resize(New MagickGeometry(CType(image.Width, UInteger), CType(image.Height, UInteger)))
                                                            image.FilterType = FilterType.Lanczos
                                                        Else
                                                            MessageBox.Show("请输入有效的圆角半径值")
