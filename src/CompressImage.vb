@@ -74,7 +74,6 @@ Public Class CompressImage
     End Sub
 
     Private Sub CompressImage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        MagickNative.Open()
         ' The default folder is taken from the main form's TextBox1.
         TextBox1.Text = Form1.TextBox1.Text
     End Sub
@@ -366,21 +365,3 @@ Public Class CompressImage
         End Try
     End Sub
 End Class
-
-''' <summary>
-''' Mono opens native libraries with RTLD_GLOBAL, so the glib, cairo and fontconfig that libgdiplus
-''' brought in take the place of the copies inside the Magick native library, and loading it aborts
-''' the program. Opened first with RTLD_LAZY Or RTLD_DEEPBIND (1 Or 8), the library keeps to its own
-''' copies, and Mono's later load finds it already open by its soname.
-''' </summary>
-Friend Module MagickNative
-    <DllImport("libdl.so.2")>
-    Private Function dlopen(file As String, flags As Integer) As IntPtr
-    End Function
-
-    Sub Open()
-        If Environment.OSVersion.Platform = PlatformID.Unix Then
-            dlopen(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libMagick.Native-Q8-x64.dll.so"), 1 Or 8)
-        End If
-    End Sub
-End Module

@@ -742,6 +742,7 @@ Partial Public Class Form1
 
     Public Sub New()
         InitializeComponent()
+        MagickNative.Open()
         AddHandler TextBox5.TextChanged, AddressOf TextBox_TextChanged
         AddHandler TextBox2.TextChanged, AddressOf TextBox_TextChanged
         AddHandler TextBox3.TextChanged, AddressOf TextBox_TextChanged

@@ -163,135 +163,142 @@ Partial Public Class Form1
 
                                Dim fontName As String = ComboBox3.Text
                                Dim watermarkFontStyle As FontStyle = If(CheckBox7.Checked, FontStyle.Bold, FontStyle.Regular)
-                               ' GraphicsUnit.Pixel keeps the size in image pixels, independent of
-                               ' the resolution set above.
-                               Dim fontTool As New Font(fontName, fontSize, watermarkFontStyle, GraphicsUnit.Pixel)
-                               Dim textBrush As New SolidBrush(ColorTranslator.FromHtml(watermarkColor))
+                               ' libgdiplus draws text with pango, which is not safe on several threads at once, so
+                               ' the parallel path draws one watermark at a time.
+                               semaphoreSlim.Wait()
+                               Try
+                                   ' GraphicsUnit.Pixel keeps the size in image pixels, independent of
+                                   ' the resolution set above.
+                                   Dim fontTool As New Font(fontName, fontSize, watermarkFontStyle, GraphicsUnit.Pixel)
+                                   Dim textBrush As New SolidBrush(ColorTranslator.FromHtml(watermarkColor))
 
-                               Using canvas As Graphics = Graphics.FromImage(resizedImage)
-                                   ' 设置文本渲染设置
-                                   canvas.SmoothingMode = SmoothingMode.AntiAlias
-                                   ' 测量水印文本的尺寸
-                                   Dim textSize As SizeF = canvas.MeasureString(watermarkText, fontTool)
-
-
-                                   ' 计算水印的位置
-                                   Dim horizontalMargin As Single = CSng(NumericUpDown1.Value / 100)
-                                   Dim verticalMargin As Single = CSng(NumericUpDown2.Value / 100)
-                                   ' Margins are percentages of each side: a 1000 px width at 2%
-                                   ' gives 20 px.
-                                   Dim leftMargin As Integer = CInt(resizedWidth * horizontalMargin)
-                                   Dim bottomMargin As Integer = CInt(resizedHeight * verticalMargin)
-                                   Dim x As Integer
-                                   Dim y As Integer
-                                   Select Case watermarkPosition
-                                       Case "右下角"
-                                           x = resizedWidth - CInt(textSize.Width) - leftMargin
-                                           y = resizedHeight - CInt(textSize.Height) - bottomMargin
-                                       Case "左上角"
-                                           x = leftMargin
-                                           y = bottomMargin
-                                       Case "左下角"
-                                           x = leftMargin
-                                           y = resizedHeight - CInt(textSize.Height) - bottomMargin
-                                       Case "右上角"
-                                           x = resizedWidth - CInt(textSize.Width) - leftMargin
-                                           y = bottomMargin
-                                       Case "中间"
-                                           ' For centred positions the margins shift the text
-                                           ' right and down rather than insetting it. Width 1000,
-                                           ' text 200 and margin 20 give x = 420.
-                                           x = CInt((resizedWidth - CInt(textSize.Width)) / 2 + leftMargin)
-                                           y = CInt((resizedHeight - CInt(textSize.Height)) / 2 + bottomMargin)
-                                       Case "中上"
-                                           x = CInt((resizedWidth - CInt(textSize.Width)) / 2 + leftMargin)
-                                           y = bottomMargin
-                                       Case "中下"
-                                           x = CInt((resizedWidth - CInt(textSize.Width)) / 2 + leftMargin)
-                                           y = resizedHeight - CInt(textSize.Height) - bottomMargin
-                                       ' An unrecognised position places the text at the top-left
-                                       ' corner.
-                                       Case Else
-                                           x = 0
-                                           y = 0
-                                   End Select
+                                   Using canvas As Graphics = Graphics.FromImage(resizedImage)
+                                       ' 设置文本渲染设置
+                                       canvas.SmoothingMode = SmoothingMode.AntiAlias
+                                       ' 测量水印文本的尺寸
+                                       Dim textSize As SizeF = canvas.MeasureString(watermarkText, fontTool)
 
 
-                                   If CheckBox6.Checked Then
-                                       Dim outlineWidth As Single = CSng(NumericUpDown4.Value / 100)
-                                       Dim outlineSize = fontSize * outlineWidth
-                                       ' 255 / 2 is 127.5, converted to alpha 128, so the outline
-                                       ' is half-transparent black.
-                                       Dim outlineBrush As New SolidBrush(Color.FromArgb(255 / 2, Color.Black))
+                                       ' 计算水印的位置
+                                       Dim horizontalMargin As Single = CSng(NumericUpDown1.Value / 100)
+                                       Dim verticalMargin As Single = CSng(NumericUpDown2.Value / 100)
+                                       ' Margins are percentages of each side: a 1000 px width at 2%
+                                       ' gives 20 px.
+                                       Dim leftMargin As Integer = CInt(resizedWidth * horizontalMargin)
+                                       Dim bottomMargin As Integer = CInt(resizedHeight * verticalMargin)
+                                       Dim x As Integer
+                                       Dim y As Integer
+                                       Select Case watermarkPosition
+                                           Case "右下角"
+                                               x = resizedWidth - CInt(textSize.Width) - leftMargin
+                                               y = resizedHeight - CInt(textSize.Height) - bottomMargin
+                                           Case "左上角"
+                                               x = leftMargin
+                                               y = bottomMargin
+                                           Case "左下角"
+                                               x = leftMargin
+                                               y = resizedHeight - CInt(textSize.Height) - bottomMargin
+                                           Case "右上角"
+                                               x = resizedWidth - CInt(textSize.Width) - leftMargin
+                                               y = bottomMargin
+                                           Case "中间"
+                                               ' For centred positions the margins shift the text
+                                               ' right and down rather than insetting it. Width 1000,
+                                               ' text 200 and margin 20 give x = 420.
+                                               x = CInt((resizedWidth - CInt(textSize.Width)) / 2 + leftMargin)
+                                               y = CInt((resizedHeight - CInt(textSize.Height)) / 2 + bottomMargin)
+                                           Case "中上"
+                                               x = CInt((resizedWidth - CInt(textSize.Width)) / 2 + leftMargin)
+                                               y = bottomMargin
+                                           Case "中下"
+                                               x = CInt((resizedWidth - CInt(textSize.Width)) / 2 + leftMargin)
+                                               y = resizedHeight - CInt(textSize.Height) - bottomMargin
+                                           ' An unrecognised position places the text at the top-left
+                                           ' corner.
+                                           Case Else
+                                               x = 0
+                                               y = 0
+                                       End Select
 
-                                       ' The outline is offset down and to the right by 3% of the
-                                       ' font size: 150 px gives CInt(4.5) = 4, because CInt
-                                       ' rounds halves to even.
-                                       Dim outlineOffset = CInt(fontSize * 0.03) ' 根据字体大小动态调整描边偏移量
-                                       ' 在水印文本周围绘制描边
-                                       For i As Integer = -outlineSize To outlineSize
-                                           For j As Integer = -outlineSize To outlineSize
-                                               If i * i + j * j <= outlineSize * outlineSize Then
-                                                   canvas.DrawString(watermarkText, fontTool, outlineBrush, x + outlineOffset + i, y + outlineOffset + j)
-                                               End If
+
+                                       If CheckBox6.Checked Then
+                                           Dim outlineWidth As Single = CSng(NumericUpDown4.Value / 100)
+                                           Dim outlineSize = fontSize * outlineWidth
+                                           ' 255 / 2 is 127.5, converted to alpha 128, so the outline
+                                           ' is half-transparent black.
+                                           Dim outlineBrush As New SolidBrush(Color.FromArgb(255 / 2, Color.Black))
+
+                                           ' The outline is offset down and to the right by 3% of the
+                                           ' font size: 150 px gives CInt(4.5) = 4, because CInt
+                                           ' rounds halves to even.
+                                           Dim outlineOffset = CInt(fontSize * 0.03) ' 根据字体大小动态调整描边偏移量
+                                           ' 在水印文本周围绘制描边
+                                           For i As Integer = -outlineSize To outlineSize
+                                               For j As Integer = -outlineSize To outlineSize
+                                                   If i * i + j * j <= outlineSize * outlineSize Then
+                                                       canvas.DrawString(watermarkText, fontTool, outlineBrush, x + outlineOffset + i, y + outlineOffset + j)
+                                                   End If
+                                               Next
                                            Next
-                                       Next
 
-                                   End If
-                                   '绘制水印
-                                   canvas.DrawString(watermarkText, fontTool, textBrush, x, y)
-
-                                   ' 添加图片水印
-                                   If CheckBox11.Checked Then
-                                       Dim watermarkImagePath As String = TextBox7.Text ' 水印图片路径
-
-                                       If IO.File.Exists(watermarkImagePath) Then
-                                           Dim watermarkImage As Image = Image.FromFile(watermarkImagePath)
-                                           ' 获取边距设置
-                                           Dim sizePercentage1 As Decimal = NumericUpDown1.Value
-                                           Dim opacityPercentage1 As Decimal = NumericUpDown2.Value
-
-                                           ' 将百分比转换为比例值
-                                           Dim sizeScale1 As Single = CSng(sizePercentage1 / 100)
-                                           Dim opacityScale1 As Single = CSng(opacityPercentage1 / 100)
-                                           ' 计算边距
-                                           Dim fontSize1 As Integer = CInt(resizedWidth * sizeScale1)
-                                           Dim fontSize2 As Integer = CInt(resizedHeight * opacityScale1)
-
-                                           ' 计算水印的位置
-                                           Dim watermarkX As Integer
-                                           Dim watermarkY As Integer
-
-                                           ' 根据水印位置确定水印的位置
-                                           Select Case ComboBox1.Text
-                                               Case "右下角" ' Right Bottom
-                                                   watermarkX = resizedWidth - watermarkImage.Width * 2 - fontSize1
-                                                   watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
-                                               Case "左上角" ' Left Top
-                                                   watermarkX = fontSize1
-                                                   watermarkY = fontSize2
-                                               Case "左下角" ' Left Bottom
-                                                   watermarkX = fontSize1
-                                                   watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
-                                               Case "右上角" ' Right Top
-                                                   watermarkX = resizedWidth - watermarkImage.Width * 2 - fontSize1
-                                                   watermarkY = fontSize2
-                                               Case "中间" ' Center
-                                                   watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + fontSize1 - watermarkImage.Width / 2)
-                                                   watermarkY = CInt((resizedHeight - watermarkImage.Height) / 2 + fontSize2 - watermarkImage.Height / 2)
-                                               Case Else
-                                                   watermarkX = 0
-                                                   watermarkY = 0
-                                           End Select
-
-                                           ' 绘制图片水印
-                                           canvas.DrawImage(watermarkImage, watermarkX, watermarkY)
-
-                                           watermarkImage.Dispose() ' 释放水印图片资源
                                        End If
-                                   End If
+                                       '绘制水印
+                                       canvas.DrawString(watermarkText, fontTool, textBrush, x, y)
 
-                               End Using
+                                       ' 添加图片水印
+                                       If CheckBox11.Checked Then
+                                           Dim watermarkImagePath As String = TextBox7.Text ' 水印图片路径
+
+                                           If IO.File.Exists(watermarkImagePath) Then
+                                               Dim watermarkImage As Image = Image.FromFile(watermarkImagePath)
+                                               ' 获取边距设置
+                                               Dim sizePercentage1 As Decimal = NumericUpDown1.Value
+                                               Dim opacityPercentage1 As Decimal = NumericUpDown2.Value
+
+                                               ' 将百分比转换为比例值
+                                               Dim sizeScale1 As Single = CSng(sizePercentage1 / 100)
+                                               Dim opacityScale1 As Single = CSng(opacityPercentage1 / 100)
+                                               ' 计算边距
+                                               Dim fontSize1 As Integer = CInt(resizedWidth * sizeScale1)
+                                               Dim fontSize2 As Integer = CInt(resizedHeight * opacityScale1)
+
+                                               ' 计算水印的位置
+                                               Dim watermarkX As Integer
+                                               Dim watermarkY As Integer
+
+                                               ' 根据水印位置确定水印的位置
+                                               Select Case ComboBox1.Text
+                                                   Case "右下角" ' Right Bottom
+                                                       watermarkX = resizedWidth - watermarkImage.Width * 2 - fontSize1
+                                                       watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
+                                                   Case "左上角" ' Left Top
+                                                       watermarkX = fontSize1
+                                                       watermarkY = fontSize2
+                                                   Case "左下角" ' Left Bottom
+                                                       watermarkX = fontSize1
+                                                       watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
+                                                   Case "右上角" ' Right Top
+                                                       watermarkX = resizedWidth - watermarkImage.Width * 2 - fontSize1
+                                                       watermarkY = fontSize2
+                                                   Case "中间" ' Center
+                                                       watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + fontSize1 - watermarkImage.Width / 2)
+                                                       watermarkY = CInt((resizedHeight - watermarkImage.Height) / 2 + fontSize2 - watermarkImage.Height / 2)
+                                                   Case Else
+                                                       watermarkX = 0
+                                                       watermarkY = 0
+                                               End Select
+
+                                               ' 绘制图片水印
+                                               canvas.DrawImage(watermarkImage, watermarkX, watermarkY)
+
+                                               watermarkImage.Dispose() ' 释放水印图片资源
+                                           End If
+                                       End If
+
+                                   End Using
+                               Finally
+                                   semaphoreSlim.Release()
+                               End Try
                            End If
 
 

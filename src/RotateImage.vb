@@ -20,7 +20,6 @@ Public Class RotateImage
         Label3.Top = RoundedButton1.Bottom + 5
     End Sub
     Private Sub RotateImage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        MagickNative.Open()
         TextBox1.Text = Form1.TextBox1.Text
     End Sub
     Private cancellationTokenSource As CancellationTokenSource

@@ -57,6 +57,11 @@ Namespace Sunny.UI
     Public Class UITextBox
         Inherits TextBox
 
+        ' SunnyUI's text box takes a transparent background (viewForm sets one).
+        Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
+
         Public Property Watermark As String
         Public Property Radius As Integer
         Public Property ShowText As Boolean

@@ -2,15 +2,6 @@ Imports System.Reflection
 Imports ImageMagick
 
 Public Class ConvertTests
-    ' Host aid for the test host: it shadow-copies Magick.NET away from its native library, and that
-    ' library's own copy of glib clashes with the one GDI+ has loaded. Loaded from the build folder
-    ' with its own symbols bound first (RTLD_NOW Or RTLD_DEEPBIND), it is then found by its soname
-    ' when Magick.NET asks for it.
-    Private Declare Function dlopen Lib "libdl.so.2" (file As String, flags As Integer) As IntPtr
-    Shared Sub New()
-        dlopen(Path.Combine(Path.GetDirectoryName(New Uri(GetType(MagickImage).Assembly.CodeBase).LocalPath), "libMagick.Native-Q8-x64.dll.so"), 2 Or 8)
-    End Sub
-
     ''' <summary>A fresh main window whose output folder is folder\out, and the converter opened over it.</summary>
     Private Shared Function OpenConverter(folder As String) As ImagesConvert
         Dim main = Ui.StartMainForm(folder)
