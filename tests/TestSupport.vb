@@ -2,6 +2,8 @@ Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Threading
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs every test body on one thread that owns the forms, as the program's UI thread does; the
 ''' program's default form instances (My.Forms) belong to that thread.
@@ -31,6 +33,10 @@ Friend Module Ui
                          Catch ex As Exception
                              failure = ex
                          Finally
+                             ' libgdiplus objects left to the finalizer are freed now, not while
+                             ' the next test draws.
+                             GC.Collect()
+                             GC.WaitForPendingFinalizers()
                              done.Set()
                          End Try
                      End Sub)
