@@ -65,7 +65,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Runs at most ProcessorCount × NumericUpDown5 images at once; for example, 8 cores with a
-    ''' setting of 2 allows 16. It returns how many images finished without throwing.
+    ''' setting of 2 allows 16. It returns how many images it went through; ProcessSingleImageAsync
+    ''' skips a failing image silently.
     ''' </summary>
     Private Async Function ProcessImagesWithThreadsAsync(imageFiles As String(), saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task(Of Integer)
         Dim totalImage As Integer = imageFiles.Length
