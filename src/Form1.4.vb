@@ -65,12 +65,12 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Runs at most ProcessorCount × NumericUpDown5 images at once; for example, 8 cores with a
-    ''' setting of 2 allows 16. It returns how many images it went through; ProcessSingleImageAsync
-    ''' skips a failing image silently.
+    ''' setting of 2 allows 16. It returns how many images finished without throwing.
     ''' </summary>
     Private Async Function ProcessImagesWithThreadsAsync(imageFiles As String(), saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task(Of Integer)
         Dim totalImage As Integer = imageFiles.Length
         Dim processedImage As Integer = 0
+        Dim writtenImage As Integer = 0
         Dim maxConcurrency As Integer = Convert.ToInt32(NumericUpDown5.Value)
         Dim concurrencyLimit As Integer = Environment.ProcessorCount * maxConcurrency
         Dim semaphore As New SemaphoreSlim(concurrencyLimit)
@@ -83,7 +83,7 @@ Partial Public Class Form1
             Dim processTask = Task.Run(
         Async Function()
             Try
-                Await ProcessSingleImageAsync(file, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+                If Await ProcessSingleImageAsync(file, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension) Then Interlocked.Increment(writtenImage)
             Finally
                 semaphore.Release()
             End Try
@@ -102,17 +102,19 @@ Partial Public Class Form1
         ' Waits for the images still in flight; an exception from any image is raised here, after
         ' all have finished.
         Await Task.WhenAll(tasks)
-        Return processedImage
+        Return writtenImage
     End Function
 
     ''' <summary>
     ''' One image of the parallel path. 多线程中会忽略所有提示: a failing image shows nothing and the
-    ''' run goes on with the others.
+    ''' run goes on with the others. Returns whether the image was written.
     ''' </summary>
-    Private Async Function ProcessSingleImageAsync(file As String, saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task
+    Private Async Function ProcessSingleImageAsync(file As String, saveFolder As String, targetWidth As Integer, targetHeight As Integer, percentage As Single, saveFormat As ImageFormat, saveExtension As String) As Task(Of Boolean)
         Try
             Await ProcessImageAsync(file, saveFolder, targetWidth, targetHeight, percentage, saveFormat, saveExtension)
+            Return True
         Catch ex As Exception
+            Return False
         End Try
     End Function
 

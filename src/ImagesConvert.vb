@@ -1377,6 +1377,7 @@ Public Class ImagesConvert
                                                            ' 使用高斯模糊平滑边缘
                                                            mask.Blur(0, 0.5)
 
+                                                           image.Alpha(AlphaOption.Set)
                                                            image.Composite(mask, 0, 0, CompositeOperator.DstIn)
 
                                                            image.Resize(New MagickGeometry(CType(image.Width, UInteger), CType(image.Height, UInteger)))

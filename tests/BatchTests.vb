@@ -53,6 +53,7 @@ Public Class BatchTests
         Ui.Run(Sub()
                    Dim source As String = Nothing, output As String = Nothing
                    Dim main = Prepare(source, output, "a.png", "b.png", "c.png")
+                   File.WriteAllText(Path.Combine(source, "d.png"), "not a picture")
                    main.CheckBox3.Checked = True
                    main.CheckBox5.Checked = True
                    main.TextBox7.Text = "logo.png"
@@ -60,6 +61,7 @@ Public Class BatchTests
                        Assert.Contains("共处理3张", RunBatch(main, dialogs))
                        Assert.Single(dialogs.Messages)
                    End Using
+                   Assert.Equal(100, main.ProgressBar1.Value)
                    Assert.Equal({"a.jpg", "b.jpg", "c.jpg"}, Directory.GetFiles(output).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
                    Assert.Equal("logo.png", main.TextBox7.Text)
                    Assert.Equal("", main.TextBox6.Text)

@@ -55,20 +55,20 @@ Public Class ConvertTests
     Public Sub IconTakesTheChosenSizeAndRoundedCornersKeepTheImageSize()
         Ui.Run(Sub()
                    Dim folder = Ui.NewFolder()
-                   Dim png = Path.Combine(folder, "a.png")
-                   Ui.SavePicture(png, 200, 200, Imaging.ImageFormat.Png)
+                   Dim jpg = Path.Combine(folder, "a.jpg")
+                   Ui.SavePicture(jpg, 200, 200)
                    Dim form = OpenConverter(folder)
-                   Drop(form, png)
+                   Drop(form, jpg)
                    form.ComboBox1.SelectedItem = "ICO"
                    form.ComboBox3.SelectedItem = "32x32"
                    Convert(form)
-                   Using icon As New MagickImage(Path.Combine(folder, "out", "a.png.ico"))
+                   Using icon As New MagickImage(Path.Combine(folder, "out", "a.jpg.ico"))
                        Assert.Equal({32UI, 32UI}, {icon.Width, icon.Height})
                    End Using
                    form.ComboBox1.SelectedItem = "PNG"
                    form.UiCheckBox2.Checked = True
                    Convert(form)
-                   Using rounded As New Bitmap(Path.Combine(folder, "out", "a.png.png"))
+                   Using rounded As New Bitmap(Path.Combine(folder, "out", "a.jpg.png"))
                        Assert.Equal(New Size(200, 200), rounded.Size)
                        Assert.Equal(0, rounded.GetPixel(0, 0).A)
                        Assert.Equal(255, rounded.GetPixel(100, 100).A)
