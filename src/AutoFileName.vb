@@ -66,8 +66,11 @@ Public Class AutoFileName
 
         Dim FileNameRuleContent As String = UiTextBox3.Text.Trim()
         Dim Connector As String = If(UiCheckBox5.Checked, UiTextBox6.Text, String.Empty)
-        ' Throws if the start box does not hold an integer in Int32 range.
-        Dim Numx As Integer = Integer.Parse(UiTextBox1.Text)
+        Dim Numx As Integer
+        If Not Integer.TryParse(UiTextBox1.Text, Numx) Then
+            MessageBox.Show("起始数字必须是整数", "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         Dim Timesss As String = UiTextBox5.Text
 
         Dim textBoxesList As List(Of Sunny.UI.UITextBox) = New List(Of Sunny.UI.UITextBox)()
@@ -82,7 +85,8 @@ Public Class AutoFileName
         FileNameRuleContent = ReplaceInvalidChars(FileNameRuleContent)
         Connector = ReplaceInvalidChars(Connector)
         ' The time format is cleaned before use, so a ":" or "/" in it becomes a literal "_"
-        ' instead of a time or date separator.
+        ' instead of a time or date separator; the formatted stamp is cleaned as well, since an
+        ' empty or one-letter standard format brings its own separators.
         Timesss = ReplaceInvalidChars(Timesss)
         ' The cleaned text is written back, so the user sees exactly what was inserted.
         UiTextBox2.Text = ReplaceInvalidChars(UiTextBox2.Text)
@@ -99,7 +103,7 @@ Public Class AutoFileName
                 Replace("{Num}", Numx.ToString()).
                 Replace("{Lword}", UiTextBox2.Text).
                 Replace("{Rword}", UiTextBox4.Text).
-                Replace("{Time}", Date.Now.ToString(Timesss))
+                Replace("{Time}", ReplaceInvalidChars(Date.Now.ToString(Timesss)))
 
             ' 将拼接后的字符串赋值给 TextBox 的 Text 属性
             textBox.Text = fileName

@@ -26,9 +26,8 @@ Public Class IniFile
                 ' are searched as well.
                 inSection = line.Equals("[" & section & "]", StringComparison.OrdinalIgnoreCase)
             ElseIf inSection Then
-                ' A line needs exactly one "=" to match, so "k=a=b" is never found and the default
-                ' is returned.
-                Dim parts = line.Split("="c)
+                ' Only the first "=" splits, so "k=a=b" gives "a=b".
+                Dim parts = line.Split(New Char() {"="c}, 2)
                 If parts.Length = 2 AndAlso parts(0).Trim().Equals(key, StringComparison.OrdinalIgnoreCase) Then
                     Return parts(1).Trim()
                 End If
@@ -72,8 +71,8 @@ Public Class IniFile
                         End If
                     End If
                 ElseIf inTargetSection Then
-                    Dim parts = currentLine.Split("="c)
-                    ' Uses the same one-"=" rule as ReadString. Every matching line in the section
+                    Dim parts = currentLine.Split(New Char() {"="c}, 2)
+                    ' Uses the same first-"=" rule as ReadString. Every matching line in the section
                     ' is rewritten, not just the first.
                     If parts.Length = 2 AndAlso parts(0).Trim().Equals(key, StringComparison.OrdinalIgnoreCase) Then
                         lines.Add(key & "=" & value)

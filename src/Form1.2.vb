@@ -52,7 +52,7 @@ Partial Public Class Form1
             RadioButton3.Checked = True
         End If
         If CheckBox4.Checked Then
-            If String.IsNullOrEmpty(TextBox6.Text) AndAlso Not CheckBox5.Checked AndAlso String.IsNullOrEmpty(TextBox7.Text) Then
+            If String.IsNullOrEmpty(TextBox6.Text) AndAlso Not CheckBox5.Checked AndAlso Not CheckBox11.Checked Then
                 Me.Invoke(Sub()
                               MessageBox.Show("您选了添加文字/日期/水印，但没有输入内容")
                               TabControl1.SelectedIndex = 1
@@ -86,9 +86,9 @@ Partial Public Class Form1
                 Return
             Else
                 saveFolder = UiTextBox1.Text
-                ' Only the parent of the output folder has to exist. CreateSaveFolder creates the
-                ' folder itself when the batch starts.
-                If Not Directory.Exists(Path.GetDirectoryName(saveFolder)) Then
+                ' The output folder or its parent has to exist (a drive root has no parent).
+                ' CreateSaveFolder creates the folder itself when the batch starts.
+                If Not Directory.Exists(saveFolder) AndAlso Not Directory.Exists(Path.GetDirectoryName(saveFolder)) Then
                     MessageBox.Show("无效的保存目录", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     TabControl1.SelectedIndex = 3
                     Return
@@ -323,16 +323,16 @@ Partial Public Class Form1
         Label33.Enabled = True
         CheckBox10.Enabled = True
         CheckBox11.Enabled = True
-        ' NumericUpDown5 follows CheckBox3 here, just as CheckBox3_CheckedChanged does. Button5 is
-        ' enabled only for the image watermark, and TextBox6 stays locked while the date option is
-        ' on.
+        ' NumericUpDown5 follows CheckBox3 here, just as CheckBox3_CheckedChanged does. With the
+        ' image watermark its handler enables Button5 and locks the text controls again, and
+        ' TextBox6 stays locked while the date option is on.
         If CheckBox3.Checked = True Then
             NumericUpDown5.Enabled = True
         Else
             NumericUpDown5.Enabled = False
         End If
         If CheckBox11.Checked = True Then
-            Button5.Enabled = True
+            CheckBox11_CheckedChanged(CheckBox11, EventArgs.Empty)
         End If
 
         UpdateLabel5Position()
@@ -375,7 +375,7 @@ Partial Public Class Form1
         Dim hWnd As IntPtr = IntPtr.Zero
 
         For Each p As Process In processes
-            If p.MainWindowTitle.Contains(Path.GetFileName(saveFolder)) Then
+            If p.MainWindowTitle.Contains(Path.GetFileName(saveFolder.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar))) Then
                 hWnd = p.MainWindowHandle
                 ShowWindow(hWnd, 9)
                 SetForegroundWindow(hWnd)
@@ -446,9 +446,8 @@ Partial Public Class Form1
                 Return String.Empty
             End If
 
-            ' Only the text between the first and second "=" is returned. For example, "k=a=b"
-            ' gives "a".
-            Return line.Split("="c)(1).Trim()
+            ' Everything after the first "=" is returned. For example, "k=a=b" gives "a=b".
+            Return line.Split(New Char() {"="c}, 2)(1).Trim()
         Catch ex As Exception
             Return String.Empty
         End Try
@@ -693,13 +692,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim fileDialog As New OpenFileDialog()
-        fileDialog.Filter = "Image Files (*.png;*.jpg;*.jpeg)|*.png;*.jpg;*.jpeg"
-        fileDialog.Title = "选择需要添加的水印图片"
+        Using fileDialog As New OpenFileDialog()
+            fileDialog.Filter = "Image Files (*.png;*.jpg;*.jpeg)|*.png;*.jpg;*.jpeg"
+            fileDialog.Title = "选择需要添加的水印图片"
 
-        If fileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            TextBox7.Text = fileDialog.FileName
-        End If
+            If fileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                TextBox7.Text = fileDialog.FileName
+            End If
+        End Using
     End Sub
 
     ''' <summary>
@@ -720,7 +720,7 @@ Partial Public Class Form1
             CheckBox6.Enabled = False
             Label33.Enabled = False
         Else
-            TextBox6.Enabled = True
+            TextBox6.Enabled = Not CheckBox5.Checked
             NumericUpDown3.Enabled = True
             ComboBox4.Enabled = True
             ComboBox3.Enabled = True
@@ -798,11 +798,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Label33_Click(sender As Object, e As EventArgs) Handles Label33.Click
-        Dim dialog As New ColorDialog()
-        If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim selectedColor As Color = dialog.Color
-            Label33.BackColor = selectedColor
-        End If
+        Using dialog As New ColorDialog()
+            If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim selectedColor As Color = dialog.Color
+                Label33.BackColor = selectedColor
+            End If
+        End Using
     End Sub
 
 

@@ -99,8 +99,8 @@ Partial Public Class Form1
             tasks.Add(processTask)
         Next
 
-        ' Waits for the images still in flight; an exception from any image is raised here, after
-        ' all have finished.
+        ' Waits for the images still in flight; ProcessSingleImageAsync keeps an image's exception
+        ' to itself, so none is raised here.
         Await Task.WhenAll(tasks)
         Return writtenImage
     End Function

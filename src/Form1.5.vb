@@ -278,10 +278,13 @@ Partial Public Class Form1
         OpenUrl = GetIniValue(iniContent, "ImageTools", "url")
         ' A missing or empty key skips the banner.
         If Not String.IsNullOrEmpty(imagesurl) Then
-            ' Any load failure is swallowed and the banner stays empty.
+            ' Any load failure is swallowed and the banner stays empty. GetURL runs on a pool
+            ' thread, so the picture box is set on the UI thread.
             Try
-                PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
-                PictureBox1.Load(imagesurl)
+                Invoke(Sub()
+                           PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
+                           PictureBox1.Load(imagesurl)
+                       End Sub)
             Catch ex As Exception
             End Try
         End If

@@ -8,6 +8,7 @@ Public Class Form2
     Private checkBox5Checked As Boolean
     Private imageBitmap As Bitmap
     Private textBitmap As Bitmap
+    Private shownImagePath As String
     Private WithEvents updateTimer As New Timer With {.Interval = 1000}
     Private mainForm As Form1 ' 声明为Form1类型
 
@@ -31,11 +32,12 @@ Public Class Form2
     Private Sub LoadImage()
         ' Matching ignores case, and only the first match in GetFiles order is shown.
         Dim imageFiles = Directory.GetFiles(folderPath).
-        Where(Function(f) {".jpg", ".jpeg", ".png", ".tiff", ".ico", ".bmp", ".tif", "gif"}.
+        Where(Function(f) {".jpg", ".jpeg", ".png", ".tiff", ".ico", ".bmp", ".tif", ".gif"}.
         Any(Function(ext) f.EndsWith(ext, StringComparison.OrdinalIgnoreCase))).
         ToArray()
         If imageFiles.Length > 0 Then
             Dim firstImagePath = imageFiles(0)
+            shownImagePath = firstImagePath
             ' Image.FromFile holds the file open until disposed, so the pixels are copied into a
             ' separate 32bpp bitmap and the original can be released at the end of this block.
             Using originalImage As Image = Image.FromFile(firstImagePath)
@@ -86,7 +88,8 @@ Public Class Form2
             Return
         End If
 
-        ' 更新文字 Bitmap
+        ' 更新文字 Bitmap; the one drawn on the last tick is no longer needed.
+        textBitmap?.Dispose()
         textBitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height, Imaging.PixelFormat.Format32bppArgb)
         textBitmap.SetResolution(96, 96)
 
@@ -123,10 +126,13 @@ Public Class Form2
                         End If
                     Next
                 Next
+                strokeBrush.Dispose()
             End If
 
             ' Drawn after the stroke so the main text sits on top of it.
             textGraphics.DrawString(textToDraw, textFont, textBrush, GetTextPosition(textSize))
+            textFont.Dispose()
+            textBrush.Dispose()
         End Using
 
         ' 创建最终的组合Bitmap
@@ -194,7 +200,10 @@ Public Class Form2
             End If
         End Using
 
+        ' The previous combined picture is released; the loaded photo itself stays.
+        Dim previousImage As Image = PictureBox1.Image
         PictureBox1.Image = combinedBitmap
+        If previousImage IsNot imageBitmap Then previousImage?.Dispose()
     End Sub
 
     ''' <summary>
@@ -207,7 +216,7 @@ Public Class Form2
             If mainForm.CheckBox5.Checked Then
                 Dim originalImage As Image = PictureBox1.Image
                 If originalImage IsNot Nothing Then
-                    Dim firstImagePath As String = Directory.GetFiles(folderPath).FirstOrDefault()
+                    Dim firstImagePath As String = shownImagePath
                     Dim exifDateTime = GetExifDateTime(firstImagePath)
                     ' When there is no readable EXIF DateTimeOriginal, the file creation time is
                     ' used, in the same format.
@@ -226,7 +235,7 @@ Public Class Form2
             If mainForm.CheckBox5.Checked Then
                 Dim originalImage As Image = PictureBox1.Image
                 If originalImage IsNot Nothing Then
-                    Dim firstImagePath As String = Directory.GetFiles(folderPath).FirstOrDefault()
+                    Dim firstImagePath As String = shownImagePath
                     Dim exifDateTime = GetExifDateTime(firstImagePath)
                     If String.IsNullOrEmpty(exifDateTime) Then
                         Return File.GetCreationTime(firstImagePath).ToString(GetDateFormat())

@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports ImageMagick
+
 ''' <summary>The main window's batch job (Button2 "一键处理") and the settings it keeps.</summary>
 Public Class BatchTests
     ''' <summary>A main window with a source folder of pictures and its own output folder.</summary>
@@ -44,6 +47,28 @@ Public Class BatchTests
                        End Using
                    Next
                    Assert.False(main.ProgressBar1.Visible)
+
+                   ' A 20x20 image watermark, centred or centred at the top; the margins of 2% add
+                   ' 4 and 2 pixels.
+                   Dim logo = Path.Combine(Path.GetDirectoryName(source), "logo.png")
+                   Using bmp As New Bitmap(20, 20)
+                       Using g = Graphics.FromImage(bmp)
+                           g.Clear(Color.Red)
+                       End Using
+                       bmp.Save(logo, Imaging.ImageFormat.Png)
+                   End Using
+                   main.CheckBox11.Checked = True
+                   main.TextBox7.Text = logo
+                   For Each placed In {New With {.Position = "中间", .Y = 42}, New With {.Position = "中上", .Y = 2}}
+                       main.ComboBox1.SelectedItem = placed.Position
+                       Using dialogs As New Dialogs(Function(f) DialogResult.No)
+                           RunBatch(main, dialogs)
+                       End Using
+                       Using picture As New Bitmap(Path.Combine(output, "a.png"))
+                           Assert.Equal(Color.Red.ToArgb(), picture.GetPixel(94, placed.Y).ToArgb())
+                           Assert.Equal(Color.Red.ToArgb(), picture.GetPixel(113, placed.Y + 19).ToArgb())
+                       End Using
+                   Next
                    main.Dispose()
                End Sub)
     End Sub
@@ -135,7 +160,7 @@ Public Class BatchTests
                    main.RadioButton5.Checked = True
                    main.CheckBox9.Checked = True
                    main.UiCheckBox3.Checked = True
-                   main.UiTextBox1.Text = Path.Combine(folder, "out")
+                   main.UiTextBox1.Text = Path.Combine(folder, "out=1")
                    main.TabControl1.SelectedIndex = 3
                    Dim font = main.ComboBox3.SelectedItem
                    main.Close()
@@ -147,7 +172,7 @@ Public Class BatchTests
                    Assert.True(main.CheckBox1.Checked)
                    Assert.True(main.RadioButton5.Checked)
                    Assert.True(main.CheckBox9.Checked)
-                   Assert.Equal(Path.Combine(folder, "out"), main.UiTextBox1.Text)
+                   Assert.Equal(Path.Combine(folder, "out=1"), main.UiTextBox1.Text)
                    Assert.Equal(3, main.TabControl1.SelectedIndex)
 
                    ' Unchecked, the next start comes back with the defaults.
@@ -158,6 +183,36 @@ Public Class BatchTests
                    Assert.True(main.RadioButton3.Checked)
                    Assert.True(main.UiCheckBox2.Checked)
                    main.Dispose()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewShowsTheFirstPictureWithTheDateItWasTaken()
+        Ui.Run(Sub()
+                   Dim folder = Ui.NewFolder()
+                   Using image As New MagickImage(MagickColors.SteelBlue, 60, 40)
+                       Dim exif As New ExifProfile()
+                       exif.SetValue(ExifTag.DateTimeOriginal, "2020:01:02 03:04:05")
+                       image.SetProfile(exif)
+                       image.Write(Path.Combine(folder, "b.jpg"), MagickFormat.Jpeg)
+                   End Using
+                   ' Files that are no pictures, listed before the photo on most file systems.
+                   For i = 1 To 10
+                       File.WriteAllText(Path.Combine(folder, $"note{i}.txt"), "not a picture")
+                   Next
+                   Dim main = Ui.StartMainForm(Ui.NewFolder())
+                   main.TextBox1.Text = folder
+                   main.CheckBox5.Checked = True
+                   main.ComboBox4.SelectedIndex = 7
+                   main.TabControl1.SelectedIndex = 1
+                   main.Button4.PerformClick()
+                   Dim preview = Application.OpenForms.OfType(Of ImageTools.Form2)().Single()
+                   Dim ratio = preview.PictureBox1.Width / preview.PictureBox1.Height
+                   Dim text = GetType(ImageTools.Form2).GetMethod("GetTextToDraw", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(preview, Nothing)
+                   preview.Dispose()
+                   main.Dispose()
+                   Assert.Equal(3.0 / 2, ratio, 1)
+                   Assert.Equal("20200102", text)
                End Sub)
     End Sub
 

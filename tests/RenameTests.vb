@@ -30,6 +30,12 @@ Public Class RenameTests
                    fill.UiCheckBox1.Checked = True
                    fill.UiCheckBox5.Checked = True
                    Assert.Equal("{Num}{link}{Lword}", fill.UiTextBox3.Text)
+                   fill.UiTextBox1.Text = "x"
+                   Using dialogs As New Dialogs()
+                       fill.CustomUIButton2.PerformClick()
+                       Assert.Equal("起始数字必须是整数", dialogs.Messages.Single())
+                   End Using
+                   Assert.Equal({"a", "b", "c"}, NewNames(form))
                    fill.UiTextBox1.Text = "1"
                    fill.UiTextBox2.Text = "trip"
                    fill.UiTextBox6.Text = "-"
