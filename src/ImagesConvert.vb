@@ -57,7 +57,7 @@ Public Class ImagesConvert
             Dim line As String = lines.FirstOrDefault(Function(l) l.Trim().StartsWith(key & "="))
             If String.IsNullOrEmpty(line) Then Return String.Empty
 
-            Return line.Split("="c)(1).Trim()
+            Return line.Split(New Char() {"="c}, 2)(1).Trim()
         Catch ex As Exception
             Return String.Empty
         End Try
@@ -181,6 +181,7 @@ Public Class ImagesConvert
 
         ' 使用 TextRenderer 绘制文本，确保可以实时更新并使用设置的字体
         TextRenderer.DrawText(e.Graphics, e.SubItem.Text, font, e.Bounds, e.SubItem.ForeColor, TextFormatFlags.VerticalCenter)
+        font.Dispose()
 
         ' 防止默认绘制
         e.DrawDefault = False
@@ -263,12 +264,12 @@ Public Class ImagesConvert
         Dim files() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
         UiLabel2.Visible = True
         AddFilesDisableBT()
+        ' 使用 HashSet 提高查找效率
+        Dim existingFilePaths As New HashSet(Of String)(listViewFiles.Items.Cast(Of ListViewItem)().Select(Function(item) item.Tag.ToString()), StringComparer.OrdinalIgnoreCase)
 
         System.Threading.Tasks.Task.Run(Sub()
                                             Dim fileInfos As New List(Of ListViewItem)()
                                             Dim duplicateFiles As New List(Of String)()
-                                            ' 使用 HashSet 提高查找效率
-                                            Dim existingFilePaths As New HashSet(Of String)(listViewFiles.Items.Cast(Of ListViewItem)().Select(Function(item) item.Tag.ToString()), StringComparer.OrdinalIgnoreCase)
 
                                             For Each filePath In files
                                                 Try
@@ -318,7 +319,7 @@ Public Class ImagesConvert
                                                                      End Sub)
                                             End If
 
-                                            UiLabel2.Visible = False
+                                            listViewFiles.Invoke(Sub() UiLabel2.Visible = False)
                                             If duplicateFiles.Count > 0 Then
                                                 listViewFiles.Invoke(Sub()
                                                                          ShowInfoMessage(String.Format("已忽略 {0} 个已添加的文件。", duplicateFiles.Count))
@@ -634,10 +635,12 @@ Public Class ImagesConvert
                                                                              listViewFiles.Refresh()
                                                                          End Sub)
                                                 Else
-                                                    For i As Integer = selectedItems.Count - 1 To 0 Step -1
-                                                        listViewFiles.Items.Remove(selectedItems(i))
-                                                    Next
-                                                    listViewFiles.Invoke(Sub() listViewFiles.Refresh())
+                                                    listViewFiles.Invoke(Sub()
+                                                                             For i As Integer = selectedItems.Count - 1 To 0 Step -1
+                                                                                 listViewFiles.Items.Remove(selectedItems(i))
+                                                                             Next
+                                                                             listViewFiles.Refresh()
+                                                                         End Sub)
                                                 End If
                                             End Sub)
         End If
@@ -885,8 +888,10 @@ Public Class ImagesConvert
         ' 更新PictureBox
         If Not String.IsNullOrEmpty(version) Then
             Try
-                PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
-                PictureBox1.Load(version)
+                Me.Invoke(Sub()
+                              PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
+                              PictureBox1.Load(version)
+                          End Sub)
             Catch ex As Exception
 
             End Try
@@ -1216,8 +1221,8 @@ Public Class ImagesConvert
 
         Dim saveFolderPath As String
         ' Same folder rule as OpenSaveFolder_Click: Documents\ImageTools when Form1.UiCheckBox2 is
-        ' checked, otherwise the path typed in Form1.UiTextBox1. The default folder is created on
-        ' first use.
+        ' checked, otherwise the path typed in Form1.UiTextBox1. Either folder is created on first
+        ' use; a typed one needs its parent to exist.
         If Form1.UiCheckBox2.Checked = True Then
             saveFolderPath = System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "ImageTools")
             ' 检查并创建文件夹
@@ -1244,6 +1249,7 @@ Public Class ImagesConvert
                 Form1.BringToFront()
                 Exit Sub
             End If
+            System.IO.Directory.CreateDirectory(saveFolderPath)
         End If
 
         ' Fixed before the run starts. No rows can be added during the run because
@@ -1257,6 +1263,12 @@ Public Class ImagesConvert
         Dim cancelToken As CancellationToken = cancellationTokenSource.Token
         ' One worker per logical processor.
         Dim maxParallelism As Integer = Environment.ProcessorCount ' 使用最大可用处理器数
+        ' The rows and the options are read here, on the UI thread, for the workers below.
+        Dim rows As List(Of ListViewItem) = listViewFiles.Items.Cast(Of ListViewItem)().ToList()
+        Dim iconSize As String = ComboBox3.SelectedItem.ToString
+        Dim roundCorners As Boolean = UiCheckBox2.Checked
+        Dim cornerRadiusText As String = UiTextBox1.Text
+        Dim keepPixelSize As Boolean = UiCheckBox1.Checked
 
         Try
             Await Task.Run(Sub()
@@ -1266,7 +1278,7 @@ Public Class ImagesConvert
                                    .CancellationToken = cancelToken
                                }
 
-                               Parallel.ForEach(listViewFiles.Items.Cast(Of ListViewItem)(), parallelOptions,
+                               Parallel.ForEach(rows, parallelOptions,
                                    Sub(item As ListViewItem, state As ParallelLoopState)
                                        ' Cancellation is checked once per item, and items already
                                        ' converting run to completion. Parallel.ForEach itself
@@ -1303,7 +1315,7 @@ Public Class ImagesConvert
                                                ' pixel size follows it: 12 pt at 300 DPI is
                                                ' 12/72*300 = 50 px per em, while at 72 DPI it is
                                                ' only 12 px.
-                                               Dim dpi As Integer = If(ComboBox2.SelectedItem.ToString = "不修改", 300, CInt(ComboBox2.SelectedItem))
+                                               Dim dpi As Integer = If(selectedOutputResolution = 0, 300, selectedOutputResolution)
 
                                                Dim font As New Font("Arial", fontSize)
 
@@ -1330,6 +1342,7 @@ Public Class ImagesConvert
 
                                                    textImage.Save(outputFilePath, System.Drawing.Imaging.ImageFormat.Png)
                                                End Using
+                                               font.Dispose()
                                            Else
                                                ' 使用 Magick.NET 读取和处理图片
                                                Using image As New MagickImage(inputFilePath)
@@ -1342,7 +1355,7 @@ Public Class ImagesConvert
                                                    ' MagickGeometry keeps the aspect ratio by default,
                                                    ' so a 400x200 source asked for 32x32 becomes 32x16.
                                                    If outputFormat = MagickFormat.Ico Then ' ICO 格式按选择的图标大小调整尺寸
-                                                       Dim ico As String = ComboBox3.SelectedItem.ToString
+                                                       Dim ico As String = iconSize
                                                        Dim width As Integer = Convert.ToInt32(ico.Split("x"c)(0))
                                                        Dim height As Integer = Convert.ToInt32(ico.Split("x"c)(1))
                                                        image.Resize(New MagickGeometry(CType(width, UInteger), CType(height, UInteger)))
@@ -1358,37 +1371,38 @@ Public Class ImagesConvert
                                                    ' giving square corners. Non-numeric text shows a
                                                    ' message for each image, and that image is written
                                                    ' without corners.
-                                                   If UiCheckBox2.Checked Then
+                                                   If roundCorners Then
                                                        Dim cornerRadius As Integer
-                                                       If Integer.TryParse(UiTextBox1.Text, cornerRadius) Then
+                                                       If Integer.TryParse(cornerRadiusText, cornerRadius) Then
                                                            If cornerRadius < 0 Then
                                                                cornerRadius = 0
                                                            End If
 
                                                            ' 创建一个透明背景的图像，大小与原图相同
-                                                           Dim mask As New MagickImage(MagickColors.Transparent, image.Width, image.Height)
-                                                           Dim drawables As New Drawables()
+                                                           Using mask As New MagickImage(MagickColors.Transparent, image.Width, image.Height)
+                                                               Dim drawables As New Drawables()
 
-                                                           ' 绘制带圆角的白色矩形作为遮罩
-                                                           drawables.RoundRectangle(0, 0, image.Width, image.Height, cornerRadius, cornerRadius)
-                                                           drawables.FillColor(MagickColors.White)
-                                                           drawables.Draw(TryCast(mask, IMagickImage(Of Byte)))
+                                                               ' 绘制带圆角的白色矩形作为遮罩
+                                                               drawables.RoundRectangle(0, 0, image.Width, image.Height, cornerRadius, cornerRadius)
+                                                               drawables.FillColor(MagickColors.White)
+                                                               drawables.Draw(TryCast(mask, IMagickImage(Of Byte)))
 
-                                                           ' 使用高斯模糊平滑边缘
-                                                           mask.Blur(0, 0.5)
+                                                               ' 使用高斯模糊平滑边缘
+                                                               mask.Blur(0, 0.5)
 
-                                                           image.Alpha(AlphaOption.Set)
-                                                           image.Composite(mask, 0, 0, CompositeOperator.DstIn)
+                                                               image.Alpha(AlphaOption.Set)
+                                                               image.Composite(mask, 0, 0, CompositeOperator.DstIn)
+                                                           End Using
 
                                                            image.Resize(New MagickGeometry(CType(image.Width, UInteger), CType(image.Height, UInteger)))
                                                            image.FilterType = FilterType.Lanczos
                                                        Else
-                                                           MessageBox.Show("请输入有效的圆角半径值")
+                                                           Me.Invoke(Sub() MessageBox.Show("请输入有效的圆角半径值"))
                                                        End If
                                                    End If
 
                                                    ' 获取并设置输出像素分辨率
-                                                   If UiCheckBox1.Checked Then ' 保持像素尺寸
+                                                   If keepPixelSize Then ' 保持像素尺寸
                                                        ' Pixels stay as they are and only the density
                                                        ' written to the file changes, so the printed size
                                                        ' changes instead. With "不修改" neither branch does
@@ -1576,9 +1590,9 @@ Public Class ImagesConvert
                                    If filePath.EndsWith(".txt", StringComparison.OrdinalIgnoreCase) Then
                                        ' 标记为文本文件
 
-                                       viewForm.UiLabel1.Text = "当前正在预览文本文档，预览时渲染的清晰度远会低于实际输出清晰度，文本文档默认输出DPI分辨率为300，如果文本文档选择的DPI低于150，可能会不够清晰"
+                                       viewForm.Invoke(Sub() viewForm.UiLabel1.Text = "当前正在预览文本文档，预览时渲染的清晰度远会低于实际输出清晰度，文本文档默认输出DPI分辨率为300，如果文本文档选择的DPI低于150，可能会不够清晰")
                                        ' 这里可以直接处理文本文件，而不需要调整尺寸
-                                       viewForm.UiTextBox1.Text = "文本文档无图片参数信息"
+                                       viewForm.Invoke(Sub() viewForm.UiTextBox1.Text = "文本文档无图片参数信息")
 
 
                                        Dim text As String = DetectAndReadText(filePath)
@@ -1605,12 +1619,14 @@ Public Class ImagesConvert
                                                g.DrawString(text, font, Brushes.Black, New PointF(CSng(margin / 2), CSng(margin / 2)))
 
                                            End Using
+                                           font.Dispose()
 
                                            Using ms As New MemoryStream()
                                                textImage.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
                                                ' 将内存流位置设置为0
                                                ms.Position = 0
-                                               Dim previewImage As Image = Image.FromStream(ms)
+                                               ' The image reads its stream for as long as it lives, so it gets its own copy.
+                                               Dim previewImage As Image = Image.FromStream(New MemoryStream(ms.ToArray()))
                                                ' 更新UI线程
                                                If viewForm.IsDisposed OrElse viewForm.cts.Token.IsCancellationRequested Then
                                                    Exit Sub
@@ -1647,12 +1663,12 @@ Public Class ImagesConvert
                                    Else
                                        ' 标记为图片文件
 
-                                       viewForm.UiLabel1.Text = "预览图片时的渲染格式、清晰度、尺寸等并非实际输出效果，实际输出格式和清晰度以设置为准"
+                                       viewForm.Invoke(Sub() viewForm.UiLabel1.Text = "预览图片时的渲染格式、清晰度、尺寸等并非实际输出效果，实际输出格式和清晰度以设置为准")
 
                                        ' 预览时使用的格式
                                        outputFormat = MagickFormat.Jpg
 
-                                       viewForm.UiTextBox1.Text = "图片信息加载中..."
+                                       viewForm.Invoke(Sub() viewForm.UiTextBox1.Text = "图片信息加载中...")
                                        ' 读取类型
                                        Dim readPath As String = filePath
                                        ' 使用Magick.NET库加载图片
@@ -1666,7 +1682,8 @@ Public Class ImagesConvert
                                                sourceImage.Write(ms, outputFormat)
                                                ' 将内存流位置设置为0
                                                ms.Position = 0
-                                               Dim imageResult As Image = Image.FromStream(ms)
+                                               ' The image reads its stream for as long as it lives, so it gets its own copy.
+                                               Dim imageResult As Image = Image.FromStream(New MemoryStream(ms.ToArray()))
                                                ' 更新UI线程
                                                If viewForm.IsDisposed OrElse viewForm.cts.Token.IsCancellationRequested Then
                                                    Exit Sub
@@ -1833,23 +1850,25 @@ Public Class ImagesConvert
                                            If viewForm.IsDisposed Then Exit Sub
 
                                            ' 更新 viewForm.UiTextBox1 的文本
-                                           viewForm.UiTextBox1.Text = imageInfo.ToString().Trim()
+                                           viewForm.Invoke(Sub()
+                                                               viewForm.UiTextBox1.Text = imageInfo.ToString().Trim()
 
-                                           ' Caps the box at its current width with unlimited
-                                           ' height, then sets its height to the wrapped text
-                                           ' height plus 5 px.
-                                           Dim textWidth As Integer = viewForm.UiTextBox1.Width
-                                           viewForm.UiTextBox1.MaximumSize = New Size(textWidth, 0)
+                                                               ' Caps the box at its current width with unlimited
+                                                               ' height, then sets its height to the wrapped text
+                                                               ' height plus 5 px.
+                                                               Dim textWidth As Integer = viewForm.UiTextBox1.Width
+                                                               viewForm.UiTextBox1.MaximumSize = New Size(textWidth, 0)
 
-                                           ' 检查窗体是否已经被销毁或取消加载
-                                           If viewForm.IsDisposed Then Exit Sub
+                                                               ' 检查窗体是否已经被销毁或取消加载
+                                                               If viewForm.IsDisposed Then Exit Sub
 
-                                           Dim calculatedHeight As Size = TextRenderer.MeasureText(viewForm.UiTextBox1.Text, viewForm.UiTextBox1.Font, viewForm.UiTextBox1.MaximumSize, TextFormatFlags.WordBreak)
+                                                               Dim calculatedHeight As Size = TextRenderer.MeasureText(viewForm.UiTextBox1.Text, viewForm.UiTextBox1.Font, viewForm.UiTextBox1.MaximumSize, TextFormatFlags.WordBreak)
 
-                                           ' 检查窗体是否已经被销毁或取消加载
-                                           If viewForm.IsDisposed Then Exit Sub
+                                                               ' 检查窗体是否已经被销毁或取消加载
+                                                               If viewForm.IsDisposed Then Exit Sub
 
-                                           viewForm.UiTextBox1.Height = calculatedHeight.Height + 5
+                                                               viewForm.UiTextBox1.Height = calculatedHeight.Height + 5
+                                                           End Sub)
 
                                        End Using
                                    End If

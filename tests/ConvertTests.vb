@@ -47,6 +47,10 @@ Public Class ConvertTests
                    Assert.Equal(Color.Red.ToArgb(), broken.ForeColor.ToArgb())
                    Assert.Equal("已转换 2 张，共 3 张", form.Label6.Text)
                    Assert.Equal("一键转换", form.RoundedButton3.Text)
+                   ' An output folder that does not exist yet, in one that does, is created.
+                   ImageTools.My.MyProject.Forms.Form1.UiTextBox1.Text = Path.Combine(folder, "out", "new")
+                   Convert(form)
+                   Assert.True(File.Exists(Path.Combine(folder, "out", "new", "a.png.jpg")))
                    form.Dispose()
                End Sub)
     End Sub
