@@ -9,6 +9,7 @@ Imports System.Drawing
 Public Class CompressImage
     Dim cancellationTokenSource As Threading.CancellationTokenSource
     Dim taskRunning As Boolean = False
+    Dim failedCount As Integer
 
     Private Sub RoundedButton1_Click(sender As Object, e As EventArgs) Handles RoundedButton1.Click
         Dim folderDialog As New FolderBrowserDialog
@@ -62,7 +63,7 @@ Public Class CompressImage
         Loop While qualityMax - qualityMin > qualityMinMax And attempts < maxAttempts
 
         ' Final quality setting
-        image.Quality = (qualityMin + qualityMax) \ 2
+        image.Quality = quality
     End Sub
 
     Private Sub UpdateLabel2Position()
@@ -136,9 +137,13 @@ Public Class CompressImage
         End If
     End Sub
 
-    Private Async Function CompressImagesByPercentageAsync(files As List(Of String), percentage As Integer, savePath As String, cancellationToken As Threading.CancellationToken) As Threading.Tasks.Task
+    Private Async Function CompressImagesByPercentageAsync(files As List(Of String), percentage As Integer, imagePath As String, savePath As String, cancellationToken As Threading.CancellationToken) As Threading.Tasks.Task
         Await Threading.Tasks.Task.Run(Sub()
                                            Dim processedCount As Integer = 0
+                                           failedCount = 0
+                                           ' Sources that share a base name with another source in
+                                           ' the same folder (a.jpg and a.png).
+                                           Dim sharedNames = New HashSet(Of String)(files.GroupBy(Function(f) Path.ChangeExtension(f, Nothing), StringComparer.OrdinalIgnoreCase).Where(Function(g) g.Count() > 1).SelectMany(Function(g) g))
                                            For Each file In files
                                                ' Checked once per file. The
                                                ' OperationCanceledException surfaces through the
@@ -151,12 +156,13 @@ Public Class CompressImage
                                                    End Using
 
                                                    ' Generate new file path with .jpg extension
-                                                   Dim targetFileName = Path.GetFileNameWithoutExtension(file) & ".jpg"
-                                                   ' Every output goes flat into savePath under the
-                                                   ' source's base name. Same-named files from
-                                                   ' different subfolders, or with different
-                                                   ' extensions, overwrite each other.
-                                                   Dim targetFilePath = Path.Combine(savePath, targetFileName)
+                                                   Dim targetFileName = If(sharedNames.Contains(file), Path.GetFileName(file), Path.GetFileNameWithoutExtension(file)) & ".jpg"
+                                                   ' Each output keeps the source's subfolder under
+                                                   ' savePath and its base name. A source in
+                                                   ' sharedNames keeps its extension as well (a.png
+                                                   ' gives a.png.jpg), so no output overwrites another.
+                                                   Dim targetFilePath = Path.Combine(savePath, Path.GetDirectoryName(file.Substring(imagePath.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)), targetFileName)
+                                                   Directory.CreateDirectory(Path.GetDirectoryName(targetFilePath))
 
                                                    ' Get original file size in KB
                                                    Dim originalFileSizeKB As Integer = New FileInfo(file).Length / 1024
@@ -184,11 +190,13 @@ Public Class CompressImage
                                                                      Label2.Text = $"已处理{processedCount + 1}张，共{files.Count}张"
                                                                  End Sub)
                                                    End If
-                                                   ' Any exception on a file is swallowed and the file
-                                                   ' is skipped. processedCount is not advanced, so the
-                                                   ' progress shown can stay below the total.
+                                                   ' A file that throws is skipped and counted in
+                                                   ' failedCount, which the completion message reports.
+                                                   ' processedCount is not advanced, so the progress
+                                                   ' shown can stay below the total.
                                                    processedCount += 1
                                                Catch ex As Exception
+                                                   failedCount += 1
                                                Finally
                                                    image?.Dispose() ' Ensure image is disposed properly
                                                End Try
@@ -197,9 +205,13 @@ Public Class CompressImage
                                        End Sub, cancellationToken)
     End Function
 
-    Private Async Function CompressImagesToSizeAsync(files As List(Of String), targetSizeKB As Integer, savePath As String, cancellationToken As Threading.CancellationToken) As Threading.Tasks.Task
+    Private Async Function CompressImagesToSizeAsync(files As List(Of String), targetSizeKB As Integer, imagePath As String, savePath As String, cancellationToken As Threading.CancellationToken) As Threading.Tasks.Task
         Await Threading.Tasks.Task.Run(Sub()
                                            Dim processedCount As Integer = 0
+                                           failedCount = 0
+                                           ' Sources that share a base name with another source in
+                                           ' the same folder (a.jpg and a.png).
+                                           Dim sharedNames = New HashSet(Of String)(files.GroupBy(Function(f) Path.ChangeExtension(f, Nothing), StringComparer.OrdinalIgnoreCase).Where(Function(g) g.Count() > 1).SelectMany(Function(g) g))
                                            For Each file In files
                                                ' Checked once per file. The
                                                ' OperationCanceledException surfaces through the
@@ -212,12 +224,13 @@ Public Class CompressImage
                                                    End Using
 
                                                    ' Generate new file path with .jpg extension
-                                                   Dim targetFileName = Path.GetFileNameWithoutExtension(file) & ".jpg"
-                                                   ' Every output goes flat into savePath under the
-                                                   ' source's base name. Same-named files from
-                                                   ' different subfolders, or with different
-                                                   ' extensions, overwrite each other.
-                                                   Dim targetFilePath = Path.Combine(savePath, targetFileName)
+                                                   Dim targetFileName = If(sharedNames.Contains(file), Path.GetFileName(file), Path.GetFileNameWithoutExtension(file)) & ".jpg"
+                                                   ' Each output keeps the source's subfolder under
+                                                   ' savePath and its base name. A source in
+                                                   ' sharedNames keeps its extension as well (a.png
+                                                   ' gives a.png.jpg), so no output overwrites another.
+                                                   Dim targetFilePath = Path.Combine(savePath, Path.GetDirectoryName(file.Substring(imagePath.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)), targetFileName)
+                                                   Directory.CreateDirectory(Path.GetDirectoryName(targetFilePath))
 
                                                    ' Compress image to target file size
                                                    Dim quality = 100
@@ -236,11 +249,13 @@ Public Class CompressImage
                                                                      Label2.Text = $"已处理{processedCount + 1}张，共{files.Count}张"
                                                                  End Sub)
                                                    End If
-                                                   ' Any exception on a file is swallowed and the file
-                                                   ' is skipped. processedCount is not advanced, so the
-                                                   ' progress shown can stay below the total.
+                                                   ' A file that throws is skipped and counted in
+                                                   ' failedCount, which the completion message reports.
+                                                   ' processedCount is not advanced, so the progress
+                                                   ' shown can stay below the total.
                                                    processedCount += 1
                                                Catch ex As Exception
+                                                   failedCount += 1
                                                Finally
                                                    image?.Dispose() ' Ensure image is disposed properly
                                                End Try
@@ -298,8 +313,12 @@ Public Class CompressImage
 
         ' Filter the list of image files based on allowed formats
         Dim allowedFormats As String() = {".jpg", ".jpeg", ".png", ".tiff", ".bmp"}
+        ' When the output folder lies inside the image folder, the files in it (earlier outputs)
+        ' are left out, so they are not compressed again.
+        Dim outputFolder = Path.GetFullPath(outputPath).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Dim outputInside = outputFolder.StartsWith(Path.GetFullPath(imagePath).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase)
         ' The extension is lowercased before matching, so ".JPG" is accepted.
-        imageFiles = imageFiles.Where(Function(file) allowedFormats.Contains(Path.GetExtension(file).ToLower())).ToList()
+        imageFiles = imageFiles.Where(Function(file) allowedFormats.Contains(Path.GetExtension(file).ToLower()) AndAlso Not (outputInside AndAlso Path.GetFullPath(file).StartsWith(outputFolder, StringComparison.OrdinalIgnoreCase))).ToList()
 
         If imageFiles.Count = 0 Then
             MessageBox.Show("没有找到有效的图像文件。")
@@ -343,12 +362,12 @@ Public Class CompressImage
 
         Try
             If isPercentage Then
-                Await CompressImagesByPercentageAsync(imageFiles, percentage, outputPath, cancellationTokenSource.Token)
+                Await CompressImagesByPercentageAsync(imageFiles, percentage, imagePath, outputPath, cancellationTokenSource.Token)
             Else
-                Await CompressImagesToSizeAsync(imageFiles, targetFileSize, outputPath, cancellationTokenSource.Token)
+                Await CompressImagesToSizeAsync(imageFiles, targetFileSize, imagePath, outputPath, cancellationTokenSource.Token)
             End If
 
-            Dim result As DialogResult = MessageBox.Show("处理完成，是否打开文件夹？", "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+            Dim result As DialogResult = MessageBox.Show(If(failedCount > 0, $"处理完成，{failedCount}张处理失败，是否打开文件夹？", "处理完成，是否打开文件夹？"), "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
 
             If result = DialogResult.Yes Then
                 Process.Start("explorer.exe", outputPath)

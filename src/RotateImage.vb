@@ -24,6 +24,7 @@ Public Class RotateImage
     End Sub
     Private cancellationTokenSource As CancellationTokenSource
     Private taskRunning As Boolean = False
+    Private failedCount As Integer
     Private Sub RotateImage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If taskRunning Then
             Dim result As DialogResult = MessageBox.Show("任务进行中，是否关闭？", "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -118,9 +119,13 @@ Public Class RotateImage
         End If
         ' The whole tree is listed up front so the progress maximum is known before work starts.
         Dim files = Directory.GetFiles(selectedPath, "*.*", SearchOption.AllDirectories).ToList()
-        Dim imageExtensions = {".jpg", ".jpeg", ".png", ".tiff", ".bmp", ".icon"}
+        Dim imageExtensions = {".jpg", ".jpeg", ".png", ".tiff", ".bmp", ".ico"}
+        ' When the output folder lies inside the input folder, the files in it (earlier outputs)
+        ' are left out, so they are not turned again and written over themselves.
+        Dim outputFolder = Path.GetFullPath(savePath).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Dim outputInside = outputFolder.StartsWith(Path.GetFullPath(selectedPath).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase)
         ' Extensions are lower-cased first, so ".JPG" matches. Anything not listed is ignored.
-        files = files.Where(Function(f) imageExtensions.Contains(Path.GetExtension(f).ToLower())).ToList()
+        files = files.Where(Function(f) imageExtensions.Contains(Path.GetExtension(f).ToLower()) AndAlso Not (outputInside AndAlso Path.GetFullPath(f).StartsWith(outputFolder, StringComparison.OrdinalIgnoreCase))).ToList()
         If files.Count = 0 Then
             MessageBox.Show("没有找到有效的图像文件。")
             Return
@@ -139,8 +144,8 @@ Public Class RotateImage
 
         Try
             ' A cancelled run ends here with no message.
-            Await RotateImagesAsync(files, savePath, cancellationTokenSource.Token)
-            Dim result As DialogResult = MessageBox.Show("处理完成，是否打开文件夹？", "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+            Await RotateImagesAsync(files, selectedPath, savePath, cancellationTokenSource.Token)
+            Dim result As DialogResult = MessageBox.Show(If(failedCount > 0, $"处理完成，{failedCount}张处理失败，是否打开文件夹？", "处理完成，是否打开文件夹？"), "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
             If result = DialogResult.Yes Then
                 Process.Start("explorer.exe", savePath)
             End If
@@ -156,9 +161,10 @@ Public Class RotateImage
         End Try
     End Sub
 
-    Private Async Function RotateImagesAsync(files As List(Of String), savePath As String, cancellationToken As CancellationToken) As Task
+    Private Async Function RotateImagesAsync(files As List(Of String), selectedPath As String, savePath As String, cancellationToken As CancellationToken) As Task
         Await Task.Run(Sub()
                            Dim processedCount As Integer = 0
+                           failedCount = 0
                            For Each file In files
                                ' Cancellation is checked once per file, so the file in progress is
                                ' still written.
@@ -168,14 +174,17 @@ Public Class RotateImage
                                    ' 以只读模式打开文件流
                                    Using fileStream As New FileStream(file, FileMode.Open, FileAccess.Read)
                                        ' 传入文件流到 MagickImage
-                                       image = New MagickImage(fileStream)
+                                       ' ImageMagick does not tell an icon by its content, so .ico
+                                       ' files name their format.
+                                       image = New MagickImage(fileStream, If(Path.GetExtension(file).ToLower() = ".ico", MagickFormat.Ico, MagickFormat.Unknown))
                                    End Using
                                    Dim fileName = Path.GetFileNameWithoutExtension(file)
                                    Dim extension = Path.GetExtension(file).ToLower()
-                                   ' Subfolders are flattened: "a\x.JPG" and "b\x.jpg" both become
-                                   ' savePath\x.jpg, and FileMode.Create lets the later one
-                                   ' overwrite the earlier.
-                                   Dim savePathWithExtension = Path.Combine(savePath, fileName & extension)
+                                   ' The subfolder under selectedPath is kept under savePath:
+                                   ' "a\x.JPG" and "b\x.jpg" become savePath\a\x.jpg and
+                                   ' savePath\b\x.jpg.
+                                   Dim savePathWithExtension = Path.Combine(savePath, Path.GetDirectoryName(file.Substring(selectedPath.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)), fileName & extension)
+                                   Directory.CreateDirectory(Path.GetDirectoryName(savePathWithExtension))
                                    ' Flips take precedence over any angle. Flop mirrors left-right
                                    ' and Flip mirrors top-bottom.
                                    If RadioButton7.Checked Then
@@ -221,10 +230,11 @@ Public Class RotateImage
                                                        End Sub, MethodInvoker))
                                    End If
                                    ' Counted only after a successful write. A file that throws is
-                                   ' skipped by the empty Catch, so the label can end below the
-                                   ' total.
+                                   ' skipped and counted in failedCount, which the completion
+                                   ' message reports, so the label can end below the total.
                                    processedCount += 1
                                Catch ex As Exception
+                                   failedCount += 1
                                Finally
                                    If Not image Is Nothing Then
                                        image.Dispose()

@@ -1,9 +1,12 @@
 Public Class ToolWindowTests
-    ''' <summary>A main window with an empty source folder and a custom output folder not yet made.</summary>
+    ''' <summary>
+    ''' A main window with an empty source folder and a custom output folder not yet made inside it,
+    ''' as Documents\ImageTools lies inside Documents.
+    ''' </summary>
     Private Shared Function StartWithFolders(ByRef output As String) As ImageTools.Form1
         Dim main = Ui.StartMainForm(Ui.NewFolder())
         main.TextBox1.Text = Ui.NewFolder()
-        output = Path.Combine(Ui.NewFolder(), "out")
+        output = Path.Combine(main.TextBox1.Text, "out")
         main.UiCheckBox3.Checked = True
         main.UiTextBox1.Text = output
         Return main
@@ -23,6 +26,12 @@ Public Class ToolWindowTests
                            Next
                        Next
                        bmp.Save(Path.Combine(main.TextBox1.Text, "noise.png"), Imaging.ImageFormat.Png)
+                       ' The same picture in a subfolder as PNG and BMP, and an earlier output in the output folder.
+                       Directory.CreateDirectory(Path.Combine(main.TextBox1.Text, "sub"))
+                       bmp.Save(Path.Combine(main.TextBox1.Text, "sub", "noise.png"), Imaging.ImageFormat.Png)
+                       bmp.Save(Path.Combine(main.TextBox1.Text, "sub", "noise.bmp"), Imaging.ImageFormat.Bmp)
+                       Directory.CreateDirectory(output)
+                       bmp.Save(Path.Combine(output, "old.jpg"), Imaging.ImageFormat.Jpeg)
                    End Using
                    Using dialogs As New Dialogs(Function(f) DialogResult.No)
                        Dim window As New ImageTools.CompressImage()
@@ -32,14 +41,17 @@ Public Class ToolWindowTests
                        window.RoundedButton2.PerformClick()
                        Ui.WaitFor(Function() window.RoundedButton2.Text = "开始压缩")
                        Assert.Equal({"处理完成，是否打开文件夹？"}, dialogs.Messages)
-                       Assert.Equal("已处理1张，共1张", window.Label2.Text)
+                       Assert.Equal("已处理3张，共3张", window.Label2.Text)
                        window.Close()
                    End Using
-                   Dim written = New FileInfo(Path.Combine(output, "noise.jpg"))
-                   Assert.InRange(written.Length, 10240 * 0.95, 10240 * 1.05)
-                   Using picture = Image.FromFile(written.FullName)
-                       Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, picture.RawFormat.Guid)
-                   End Using
+                   Assert.Equal(4, Directory.GetFiles(output, "*", SearchOption.AllDirectories).Length)
+                   For Each name In {"noise.jpg", Path.Combine("sub", "noise.png.jpg"), Path.Combine("sub", "noise.bmp.jpg")}
+                       Dim written = New FileInfo(Path.Combine(output, name))
+                       Assert.InRange(written.Length, 10240 * 0.95, 10240 * 1.05)
+                       Using picture = Image.FromFile(written.FullName)
+                           Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, picture.RawFormat.Guid)
+                       End Using
+                   Next
                    main.Dispose()
                End Sub)
     End Sub
@@ -72,6 +84,8 @@ Public Class ToolWindowTests
                    Dim output As String = Nothing
                    Dim main = StartWithFolders(output)
                    Ui.SavePicture(Path.Combine(main.TextBox1.Text, "a.png"), 40, 30, Imaging.ImageFormat.Png)
+                   Directory.CreateDirectory(Path.Combine(main.TextBox1.Text, "sub"))
+                   Ui.SavePicture(Path.Combine(main.TextBox1.Text, "sub", "a.png"), 20, 10, Imaging.ImageFormat.Png)
                    Dim written = Path.Combine(output, "a.png")
                    Using dialogs As New Dialogs(Function(f) DialogResult.No)
                        Dim window As New ImageTools.RotateImage()
@@ -80,9 +94,15 @@ Public Class ToolWindowTests
                            mode.Checked = True
                            window.RoundedButton1.PerformClick()
                            Ui.WaitFor(Function() window.RoundedButton1.Text = "开始处理")
+                           ' Each picture once, the second run leaving out the first run's outputs.
+                           Assert.Equal("已处理2张，共2张", window.Label3.Text)
+                           Assert.Equal(2, Directory.GetFiles(output, "*", SearchOption.AllDirectories).Length)
                            Using result As New Bitmap(written)
                                If mode Is window.RadioButton1 Then
                                    Assert.Equal(New Size(30, 40), result.Size)
+                                   Using other As New Bitmap(Path.Combine(output, "sub", "a.png"))
+                                       Assert.Equal(New Size(10, 20), other.Size)
+                                   End Using
                                Else
                                    ' Mirrored: the orange half is now on the right.
                                    Assert.Equal(Color.SteelBlue.ToArgb(), result.GetPixel(5, 15).ToArgb())
