@@ -137,6 +137,18 @@ Public Class CompressImage
         End If
     End Sub
 
+    ''' <summary>
+    ''' Each output keeps the source's subfolder under savePath and its base name. A source in
+    ''' sharedNames keeps its extension as well (a.png gives a.png.jpg), so no output overwrites
+    ''' another. The subfolder is created here.
+    ''' </summary>
+    Private Function OutputFilePath(file As String, sharedNames As HashSet(Of String), imagePath As String, savePath As String) As String
+        Dim targetFileName = If(sharedNames.Contains(file), Path.GetFileName(file), Path.GetFileNameWithoutExtension(file)) & ".jpg"
+        Dim targetFilePath = Path.Combine(savePath, Path.GetDirectoryName(file.Substring(imagePath.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)), targetFileName)
+        Directory.CreateDirectory(Path.GetDirectoryName(targetFilePath))
+        Return targetFilePath
+    End Function
+
     Private Async Function CompressImagesByPercentageAsync(files As List(Of String), percentage As Integer, imagePath As String, savePath As String, cancellationToken As Threading.CancellationToken) As Threading.Tasks.Task
         Await Threading.Tasks.Task.Run(Sub()
                                            Dim processedCount As Integer = 0
@@ -156,13 +168,7 @@ Public Class CompressImage
                                                    End Using
 
                                                    ' Generate new file path with .jpg extension
-                                                   Dim targetFileName = If(sharedNames.Contains(file), Path.GetFileName(file), Path.GetFileNameWithoutExtension(file)) & ".jpg"
-                                                   ' Each output keeps the source's subfolder under
-                                                   ' savePath and its base name. A source in
-                                                   ' sharedNames keeps its extension as well (a.png
-                                                   ' gives a.png.jpg), so no output overwrites another.
-                                                   Dim targetFilePath = Path.Combine(savePath, Path.GetDirectoryName(file.Substring(imagePath.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)), targetFileName)
-                                                   Directory.CreateDirectory(Path.GetDirectoryName(targetFilePath))
+                                                   Dim targetFilePath = OutputFilePath(file, sharedNames, imagePath, savePath)
 
                                                    ' Get original file size in KB
                                                    Dim originalFileSizeKB As Integer = New FileInfo(file).Length / 1024
@@ -224,13 +230,7 @@ Public Class CompressImage
                                                    End Using
 
                                                    ' Generate new file path with .jpg extension
-                                                   Dim targetFileName = If(sharedNames.Contains(file), Path.GetFileName(file), Path.GetFileNameWithoutExtension(file)) & ".jpg"
-                                                   ' Each output keeps the source's subfolder under
-                                                   ' savePath and its base name. A source in
-                                                   ' sharedNames keeps its extension as well (a.png
-                                                   ' gives a.png.jpg), so no output overwrites another.
-                                                   Dim targetFilePath = Path.Combine(savePath, Path.GetDirectoryName(file.Substring(imagePath.Length).TrimStart(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)), targetFileName)
-                                                   Directory.CreateDirectory(Path.GetDirectoryName(targetFilePath))
+                                                   Dim targetFilePath = OutputFilePath(file, sharedNames, imagePath, savePath)
 
                                                    ' Compress image to target file size
                                                    Dim quality = 100
