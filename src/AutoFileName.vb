@@ -66,12 +66,12 @@ Public Class AutoFileName
 
         Dim FileNameRuleContent As String = UiTextBox3.Text.Trim()
         Dim Connector As String = If(UiCheckBox5.Checked, UiTextBox6.Text, String.Empty)
-        Dim Numx As Integer
-        If Not Integer.TryParse(UiTextBox1.Text, Numx) Then
+        Dim currentNumber As Integer
+        If Not Integer.TryParse(UiTextBox1.Text, currentNumber) Then
             MessageBox.Show("起始数字必须是整数", "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
-        Dim Timesss As String = UiTextBox5.Text
+        Dim timeFormat As String = UiTextBox5.Text
 
         Dim textBoxesList As List(Of Sunny.UI.UITextBox) = New List(Of Sunny.UI.UITextBox)()
         ' ParentForm must be set through Initialize before this button is clicked; otherwise the
@@ -87,7 +87,7 @@ Public Class AutoFileName
         ' The time format is cleaned before use, so a ":" or "/" in it becomes a literal "_"
         ' instead of a time or date separator; the formatted stamp is cleaned as well, since an
         ' empty or one-letter standard format brings its own separators.
-        Timesss = ReplaceInvalidChars(Timesss)
+        timeFormat = ReplaceInvalidChars(timeFormat)
         ' The cleaned text is written back, so the user sees exactly what was inserted.
         UiTextBox2.Text = ReplaceInvalidChars(UiTextBox2.Text)
         UiTextBox4.Text = ReplaceInvalidChars(UiTextBox4.Text)
@@ -100,16 +100,16 @@ Public Class AutoFileName
             ' 拼接
             Dim fileName As String = FileNameRuleContent.
                 Replace("{link}", UiTextBox6.Text).
-                Replace("{Num}", Numx.ToString()).
+                Replace("{Num}", currentNumber.ToString()).
                 Replace("{Lword}", UiTextBox2.Text).
                 Replace("{Rword}", UiTextBox4.Text).
-                Replace("{Time}", ReplaceInvalidChars(Date.Now.ToString(Timesss)))
+                Replace("{Time}", ReplaceInvalidChars(Date.Now.ToString(timeFormat)))
 
             ' 将拼接后的字符串赋值给 TextBox 的 Text 属性
             textBox.Text = fileName
 
             ' 计数器加一
-            Numx += 1
+            currentNumber += 1
         Next
 
         Label3.Visible = True

@@ -401,15 +401,15 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CheckForDllFiles()
-        Dim dllPath1 As String = Path.Combine(Application.StartupPath, "Magick.Native-Q8-x64.dll")
-        Dim dllPath2 As String = Path.Combine(Application.StartupPath, "Magick.Native-Q8-x86.dll")
+        Dim x64Path As String = Path.Combine(Application.StartupPath, "Magick.Native-Q8-x64.dll")
+        Dim x86Path As String = Path.Combine(Application.StartupPath, "Magick.Native-Q8-x86.dll")
 
         ' A file with an empty ProductName is treated as absent. Either native Magick library on
         ' its own is enough for the full edition title.
-        Dim exists1 As Boolean = File.Exists(dllPath1) AndAlso Not String.IsNullOrEmpty(FileVersionInfo.GetVersionInfo(dllPath1).ProductName)
-        Dim exists2 As Boolean = File.Exists(dllPath2) AndAlso Not String.IsNullOrEmpty(FileVersionInfo.GetVersionInfo(dllPath2).ProductName)
+        Dim isX64Valid As Boolean = File.Exists(x64Path) AndAlso Not String.IsNullOrEmpty(FileVersionInfo.GetVersionInfo(x64Path).ProductName)
+        Dim isX86Valid As Boolean = File.Exists(x86Path) AndAlso Not String.IsNullOrEmpty(FileVersionInfo.GetVersionInfo(x86Path).ProductName)
 
-        If Not exists1 AndAlso Not exists2 Then
+        If Not isX64Valid AndAlso Not isX86Valid Then
             Label39.Visible = True
             Me.Text = "网之映图片批量处理工具 - 精简版"
         Else

@@ -165,13 +165,13 @@ Partial Public Class Form1
 
         ' Saved settings are restored only when Saveini is "1"; otherwise every control keeps its
         ' designer state.
-        Dim imgdata As String = iniFile.ReadString("Imgconfig", "Saveini", "0")
-        UiCheckBox1.Checked = imgdata = "1"
-        If imgdata = "1" Then
+        Dim saveIniValue As String = iniFile.ReadString("Imgconfig", "Saveini", "0")
+        UiCheckBox1.Checked = saveIniValue = "1"
+        If saveIniValue = "1" Then
             ' 读取 0
-            Dim menuItemStatus As String = iniFile.ReadString("Imgconfig", "Mode", "0")
+            Dim modeValue As String = iniFile.ReadString("Imgconfig", "Mode", "0")
             ' 根据读取到的值设置"单图水印"CheckBox的选中状态
-            Select Case menuItemStatus
+            Select Case modeValue
                 ' An unrecognised value leaves all mode checkboxes unchanged.
                 Case "0"
                     CheckBox4.Checked = True
@@ -182,9 +182,9 @@ Partial Public Class Form1
             End Select
 
             ' 读取 1
-            Dim menuItemStatus2 As String = iniFile.ReadString("Imgconfig", "SaveMode", "0")
+            Dim saveModeValue As String = iniFile.ReadString("Imgconfig", "SaveMode", "0")
             ' 根据读取到的值设置"同路径"和"另存路径"CheckBox的选中状态
-            Select Case menuItemStatus2
+            Select Case saveModeValue
                 Case "0"
                     UiCheckBox2.Checked = True
                 Case "1"
@@ -218,9 +218,9 @@ Partial Public Class Form1
             TextBox5.Text = iniFile.ReadString("Imgconfig", "DPI", String.Empty)
 
             ' 读取 12
-            Dim menuItemStatus3 As String = iniFile.ReadString("Imgconfig", "OutFormat", "0")
+            Dim outFormatValue As String = iniFile.ReadString("Imgconfig", "OutFormat", "0")
             ' 根据读取到的值设置格式RadioButton的选中状态
-            Select Case menuItemStatus3
+            Select Case outFormatValue
                 Case "0"
                     RadioButton3.Checked = True
                 Case "1"
@@ -231,11 +231,11 @@ Partial Public Class Form1
 
 
             ' 读取 13
-            Dim menuItemStatus4 As String = iniFile.ReadString("Imgconfig", "FileName", "0")
+            Dim fileNameValue As String = iniFile.ReadString("Imgconfig", "FileName", "0")
             ' 根据读取到的值设置格式CheckBox的选中状态
-            CheckBox8.Checked = menuItemStatus4 = "0"
+            CheckBox8.Checked = fileNameValue = "0"
             ' Any value other than "0" or "1" leaves both checkboxes unchecked.
-            CheckBox9.Checked = menuItemStatus4 = "1"
+            CheckBox9.Checked = fileNameValue = "1"
 
             ' 读取 14
             Dim tabValue As Integer = Integer.Parse(iniFile.ReadString("Imgconfig", "TabPage", "0"))

@@ -257,15 +257,15 @@ Partial Public Class Form1
                                                If IO.File.Exists(watermarkImagePath) Then
                                                    Dim watermarkImage As Image = Image.FromFile(watermarkImagePath)
                                                    ' 获取边距设置
-                                                   Dim sizePercentage1 As Decimal = NumericUpDown1.Value
-                                                   Dim opacityPercentage1 As Decimal = NumericUpDown2.Value
+                                                   Dim horizontalPercentage As Decimal = NumericUpDown1.Value
+                                                   Dim verticalPercentage As Decimal = NumericUpDown2.Value
 
                                                    ' 将百分比转换为比例值
-                                                   Dim sizeScale1 As Single = CSng(sizePercentage1 / 100)
-                                                   Dim opacityScale1 As Single = CSng(opacityPercentage1 / 100)
+                                                   Dim horizontalScale As Single = CSng(horizontalPercentage / 100)
+                                                   Dim verticalScale As Single = CSng(verticalPercentage / 100)
                                                    ' 计算边距
-                                                   Dim fontSize1 As Integer = CInt(resizedWidth * sizeScale1)
-                                                   Dim fontSize2 As Integer = CInt(resizedHeight * opacityScale1)
+                                                   Dim watermarkMarginX As Integer = CInt(resizedWidth * horizontalScale)
+                                                   Dim watermarkMarginY As Integer = CInt(resizedHeight * verticalScale)
 
                                                    ' 计算水印的位置
                                                    Dim watermarkX As Integer
@@ -274,26 +274,26 @@ Partial Public Class Form1
                                                    ' 根据水印位置确定水印的位置
                                                    Select Case ComboBox1.Text
                                                        Case "右下角" ' Right Bottom
-                                                           watermarkX = resizedWidth - watermarkImage.Width * 2 - fontSize1
-                                                           watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
+                                                           watermarkX = resizedWidth - watermarkImage.Width * 2 - watermarkMarginX
+                                                           watermarkY = resizedHeight - watermarkImage.Height * 2 - watermarkMarginY
                                                        Case "左上角" ' Left Top
-                                                           watermarkX = fontSize1
-                                                           watermarkY = fontSize2
+                                                           watermarkX = watermarkMarginX
+                                                           watermarkY = watermarkMarginY
                                                        Case "左下角" ' Left Bottom
-                                                           watermarkX = fontSize1
-                                                           watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
+                                                           watermarkX = watermarkMarginX
+                                                           watermarkY = resizedHeight - watermarkImage.Height * 2 - watermarkMarginY
                                                        Case "右上角" ' Right Top
-                                                           watermarkX = resizedWidth - watermarkImage.Width * 2 - fontSize1
-                                                           watermarkY = fontSize2
+                                                           watermarkX = resizedWidth - watermarkImage.Width * 2 - watermarkMarginX
+                                                           watermarkY = watermarkMarginY
                                                        Case "中间" ' Center
-                                                           watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + fontSize1)
-                                                           watermarkY = CInt((resizedHeight - watermarkImage.Height) / 2 + fontSize2)
+                                                           watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + watermarkMarginX)
+                                                           watermarkY = CInt((resizedHeight - watermarkImage.Height) / 2 + watermarkMarginY)
                                                        Case "中上" ' Top Centre
-                                                           watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + fontSize1)
-                                                           watermarkY = fontSize2
+                                                           watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + watermarkMarginX)
+                                                           watermarkY = watermarkMarginY
                                                        Case "中下" ' Bottom Centre
-                                                           watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + fontSize1)
-                                                           watermarkY = resizedHeight - watermarkImage.Height * 2 - fontSize2
+                                                           watermarkX = CInt((resizedWidth - watermarkImage.Width) / 2 + watermarkMarginX)
+                                                           watermarkY = resizedHeight - watermarkImage.Height * 2 - watermarkMarginY
                                                        Case Else
                                                            watermarkX = 0
                                                            watermarkY = 0

@@ -442,8 +442,8 @@ Public Class ImagesConvert
     ''' list the same way, directly below it.
     ''' </summary>
     Private Sub UpdateLabel6Position()
-        Dim centerXRoundedButton2 As Integer = CInt(RoundedButton3.Left + (RoundedButton3.Width / 2))
-        Label6.Left = CInt(centerXRoundedButton2 - (Label6.Width / 2))
+        Dim centerXRoundedButton3 As Integer = CInt(RoundedButton3.Left + (RoundedButton3.Width / 2))
+        Label6.Left = CInt(centerXRoundedButton3 - (Label6.Width / 2))
         Label6.Top = RoundedButton3.Bottom + 10
 
         Dim centerXListViewFiles As Integer = CInt(listViewFiles.Left + (listViewFiles.Width / 2))
@@ -589,7 +589,7 @@ Public Class ImagesConvert
     ''' conversion and show Label19, while other formats re-enable the button. With corners off,
     ''' this handler leaves the button alone.
     ''' </summary>
-    Private Sub UICheckBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         If ComboBox1.SelectedItem.ToString = "ICO" Then
             Label7.Visible = True
             ComboBox3.Visible = True
@@ -883,14 +883,14 @@ Public Class ImagesConvert
     Private Async Sub GetURL()
         Dim url As String = "http://soft.imagetools.example/ad/imagesurl.ini"
         Dim iniContent As String = Await GetIniContentAsync(url)
-        Dim version As String = GetIniValue(iniContent, "imgconvert", "imagesurl")
+        Dim imagesurl As String = GetIniValue(iniContent, "imgconvert", "imagesurl")
         OpenUrl = GetIniValue(iniContent, "imgconvert", "url")
         ' 更新PictureBox
-        If Not String.IsNullOrEmpty(version) Then
+        If Not String.IsNullOrEmpty(imagesurl) Then
             Try
                 Me.Invoke(Sub()
                               PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
-                              PictureBox1.Load(version)
+                              PictureBox1.Load(imagesurl)
                           End Sub)
             Catch ex As Exception
 

@@ -6,7 +6,7 @@ Public Class viewForm
     Friend cts As Threading.CancellationTokenSource
     Friend isLoading As Boolean = False
     Private Sub viewForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        UodateCenter()
+        UpdateCenter()
         Me.Icon = Form1.Icon
         Me.UiTextBox1.BackColor = Color.Transparent
         Me.UiTextBox1.ForeColor = Color.Black
@@ -17,15 +17,15 @@ Public Class viewForm
         AddHandler Me.FormClosing, AddressOf viewForm_FormClosing
     End Sub
 
-    Private Sub UodateCenter()
+    Private Sub UpdateCenter()
         ' Integer division centers the panel; an odd leftover drops one pixel.
         Dim panelX = Me.ClientSize.Width - Me.Panel1.Width
         Dim panelY = Me.ClientSize.Height - Me.Panel1.Height
         Me.Panel1.Location = New System.Drawing.Point(panelX \ 2, panelY \ 2)
 
-        Dim picboxx = Me.ClientSize.Width - Me.PictureBox1.Width
-        Dim picboxy = Me.ClientSize.Height - Me.PictureBox1.Height
-        Me.PictureBox1.Location = New System.Drawing.Point(picboxx \ 2, picboxy \ 2)
+        Dim spareWidth = Me.ClientSize.Width - Me.PictureBox1.Width
+        Dim spareHeight = Me.ClientSize.Height - Me.PictureBox1.Height
+        Me.PictureBox1.Location = New System.Drawing.Point(spareWidth \ 2, spareHeight \ 2)
         Me.UiLabel1.Location = New System.Drawing.Point(0, Me.ClientSize.Height - Me.UiLabel1.Height)
         Me.UiLabel1.Width = Me.ClientSize.Width
         ' Both toggle buttons share the top-right corner; only one is visible at a time, so the
@@ -100,7 +100,7 @@ Public Class viewForm
 
     Private Sub viewForm_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
-        UodateCenter()
+        UpdateCenter()
     End Sub
 
     Private Sub UiButton1_Click(sender As Object, e As EventArgs) Handles UiButton1.Click
