@@ -170,8 +170,7 @@ Public Class AutoFileName
 
             UiTextBox3.Text = result.ToString()
         Else
-            Dim str As String = input.Replace("{link}", "")
-            UiTextBox3.Text = str
+            UiTextBox3.Text = input.Replace("{link}", "")
         End If
     End Sub
 

@@ -369,15 +369,15 @@ Partial Public Class Form1
         End If
 
         ' An Explorer window counts as a match when its title contains the last segment of the
-        ' output path. The first match is restored (ShowWindow 9 is SW_RESTORE) and brought to the
-        ' front. Otherwise a new Explorer window is opened.
+        ' output path. The first match is restored and brought to the front. Otherwise a new
+        ' Explorer window is opened.
         Dim processes() As Process = Process.GetProcessesByName("explorer")
         Dim hWnd As IntPtr = IntPtr.Zero
 
         For Each p As Process In processes
             If p.MainWindowTitle.Contains(Path.GetFileName(saveFolder.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar))) Then
                 hWnd = p.MainWindowHandle
-                ShowWindow(hWnd, 9)
+                ShowWindow(hWnd, SW_RESTORE)
                 SetForegroundWindow(hWnd)
                 Exit For
             End If

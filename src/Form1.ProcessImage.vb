@@ -87,8 +87,7 @@ Partial Public Class Form1
                                        Dim creationTime As String = ""
                                        Dim exifReadSuccess As Boolean = False
                                        Try
-                                           Dim imagePath1 As String = imagePath
-                                           Using reader As New ExifReader(imagePath1)
+                                           Using reader As New ExifReader(imagePath)
                                                Dim dateTaken As DateTime
 
                                                ' The watermark uses DateTimeOriginal when present. A

@@ -337,18 +337,16 @@ Public Class ImagesConvert
         Try
             Dim fileName As String = System.IO.Path.GetFileName(filePath)
 
-            Dim fullPath As String = filePath
-
-            If existingFilePaths.Contains(fullPath) Then
+            If existingFilePaths.Contains(filePath) Then
                 ' 线程安全地将文件路径对象添加到集合中
                 SyncLock duplicateFiles
-                    duplicateFiles.Add(fullPath)
+                    duplicateFiles.Add(filePath)
                 End SyncLock
                 Return Nothing
             Else
                 ' 线程安全地将文件路径添加到集合中
                 SyncLock existingFilePaths
-                    existingFilePaths.Add(fullPath)
+                    existingFilePaths.Add(filePath)
                 End SyncLock
 
 
@@ -360,7 +358,7 @@ Public Class ImagesConvert
                 ' The literal "待处理" is compared in FormClosing and RoundedButton3_Click; change
                 ' all of them together.
                 item.SubItems.Add("待处理") ' 初始状态
-                item.Tag = fullPath
+                item.Tag = filePath
                 Return item
             End If
         Catch ex As UnauthorizedAccessException
@@ -1014,12 +1012,12 @@ Public Class ImagesConvert
                                            If existingFilePaths.Contains(fullPath) Then
                                                ' 线程安全地将文件路径对象添加到集合中
                                                SyncLock duplicateFiles
-                                                   duplicateFiles.Add(fullPath)
+                                                   duplicateFiles.Add(filePath)
                                                End SyncLock
                                            Else
                                                ' 线程安全地将文件路径添加到集合中
                                                SyncLock existingFilePaths
-                                                   existingFilePaths.Add(fullPath)
+                                                   existingFilePaths.Add(filePath)
                                                End SyncLock
 
                                                Dim newItem As New ListViewItem(fileName)
@@ -1106,12 +1104,12 @@ Public Class ImagesConvert
                                                If existingFilePaths.Contains(fullPath) Then
                                                    ' 线程安全地将文件路径对象添加到集合中
                                                    SyncLock duplicateFiles
-                                                       duplicateFiles.Add(fullPath)
+                                                       duplicateFiles.Add(filePath)
                                                    End SyncLock
                                                Else
                                                    ' 线程安全地将文件路径添加到集合中
                                                    SyncLock existingFilePaths
-                                                       existingFilePaths.Add(fullPath)
+                                                       existingFilePaths.Add(filePath)
                                                    End SyncLock
 
                                                    Dim newItem As New ListViewItem(fileName)
@@ -1355,9 +1353,8 @@ Public Class ImagesConvert
                                                    ' MagickGeometry keeps the aspect ratio by default,
                                                    ' so a 400x200 source asked for 32x32 becomes 32x16.
                                                    If outputFormat = MagickFormat.Ico Then ' ICO 格式按选择的图标大小调整尺寸
-                                                       Dim ico As String = iconSize
-                                                       Dim width As Integer = Convert.ToInt32(ico.Split("x"c)(0))
-                                                       Dim height As Integer = Convert.ToInt32(ico.Split("x"c)(1))
+                                                       Dim width As Integer = Convert.ToInt32(iconSize.Split("x"c)(0))
+                                                       Dim height As Integer = Convert.ToInt32(iconSize.Split("x"c)(1))
                                                        image.Resize(New MagickGeometry(CType(width, UInteger), CType(height, UInteger)))
                                                    End If
 
@@ -1385,7 +1382,7 @@ Public Class ImagesConvert
                                                                ' 绘制带圆角的白色矩形作为遮罩
                                                                drawables.RoundRectangle(0, 0, image.Width, image.Height, cornerRadius, cornerRadius)
                                                                drawables.FillColor(MagickColors.White)
-                                                               drawables.Draw(TryCast(mask, IMagickImage(Of Byte)))
+                                                               drawables.Draw(mask)
 
                                                                ' 使用高斯模糊平滑边缘
                                                                mask.Blur(0, 0.5)
@@ -1394,7 +1391,7 @@ Public Class ImagesConvert
                                                                image.Composite(mask, 0, 0, CompositeOperator.DstIn)
                                                            End Using
 
-                                                           image.Resize(New MagickGeometry(CType(image.Width, UInteger), CType(image.Height, UInteger)))
+                                                           image.Resize(New MagickGeometry(image.Width, image.Height))
                                                            image.FilterType = FilterType.Lanczos
                                                        Else
                                                            Me.Invoke(Sub() MessageBox.Show("请输入有效的圆角半径值"))
