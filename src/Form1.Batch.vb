@@ -90,7 +90,6 @@ Partial Public Class Form1
 
             ' 更新UI
             Invoke(Sub()
-                       ' 使用新的进度更新模式
                        Interlocked.Increment(processedImage)
                        processedImagesCount = processedImage
                        UpdateProgress()

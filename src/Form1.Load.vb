@@ -168,7 +168,6 @@ Partial Public Class Form1
         Dim saveIniValue As String = iniFile.ReadString("Imgconfig", "Saveini", "0")
         UiCheckBox1.Checked = saveIniValue = "1"
         If saveIniValue = "1" Then
-            ' 读取 0
             Dim modeValue As String = iniFile.ReadString("Imgconfig", "Mode", "0")
             ' 根据读取到的值设置"单图水印"CheckBox的选中状态
             Select Case modeValue
@@ -181,7 +180,6 @@ Partial Public Class Form1
                     CheckBox11.Checked = True
             End Select
 
-            ' 读取 1
             Dim saveModeValue As String = iniFile.ReadString("Imgconfig", "SaveMode", "0")
             ' 根据读取到的值设置"同路径"和"另存路径"CheckBox的选中状态
             Select Case saveModeValue
@@ -196,28 +194,17 @@ Partial Public Class Form1
             ' Load.
             ComboBox4.SelectedIndex = Integer.Parse(iniFile.ReadString("Imgconfig", "DateFormat", "0"))
 
-            ' 读取 2
             ComboBox3.SelectedItem = iniFile.ReadString("Imgconfig", "Font", String.Empty)
-            ' 读取 3
             Label33.BackColor = Color.FromArgb(Integer.Parse(iniFile.ReadString("Imgconfig", "FontColor", "0")))
-            ' 读取 4
             ComboBox1.SelectedItem = iniFile.ReadString("Imgconfig", "Position", String.Empty)
-            ' 读取 5
             NumericUpDown4.Value = Decimal.Parse(iniFile.ReadString("Imgconfig", "Shadow", "0"))
-            ' 读取 6
             NumericUpDown3.Value = Decimal.Parse(iniFile.ReadString("Imgconfig", "Proportion", "0"))
-            ' 读取 7
             NumericUpDown1.Value = Decimal.Parse(iniFile.ReadString("Imgconfig", "Xpos", "0"))
-            ' 读取 8
             NumericUpDown2.Value = Decimal.Parse(iniFile.ReadString("Imgconfig", "Ypos", "0"))
-            ' 读取 9
             CheckBox1.Checked = iniFile.ReadString("Imgconfig", "Exif", "0") = "1"
-            ' 读取 10
             CheckBox2.Checked = iniFile.ReadString("Imgconfig", "DPIvalue", "0") = "1"
-            ' 读取 11
             TextBox5.Text = iniFile.ReadString("Imgconfig", "DPI", String.Empty)
 
-            ' 读取 12
             Dim outFormatValue As String = iniFile.ReadString("Imgconfig", "OutFormat", "0")
             ' 根据读取到的值设置格式RadioButton的选中状态
             Select Case outFormatValue
@@ -230,14 +217,12 @@ Partial Public Class Form1
             End Select
 
 
-            ' 读取 13
             Dim fileNameValue As String = iniFile.ReadString("Imgconfig", "FileName", "0")
             ' 根据读取到的值设置格式CheckBox的选中状态
             CheckBox8.Checked = fileNameValue = "0"
             ' Any value other than "0" or "1" leaves both checkboxes unchecked.
             CheckBox9.Checked = fileNameValue = "1"
 
-            ' 读取 14
             Dim tabValue As Integer = Integer.Parse(iniFile.ReadString("Imgconfig", "TabPage", "0"))
             ' Guards against a saved index from a layout with a different number of tabs.
             If tabValue >= 0 And tabValue < TabControl1.TabCount Then

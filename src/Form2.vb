@@ -12,7 +12,6 @@ Public Class Form2
     Private WithEvents updateTimer As New Timer With {.Interval = 1000}
     Private mainForm As Form1 ' 声明为Form1类型
 
-    ' 修改构造函数以包含Form1对象
     Public Sub New(folderPath As String, textBox6Content As String, checkBox5Checked As Boolean, form1 As Form1)
         InitializeComponent()
         Me.folderPath = folderPath
